@@ -7,7 +7,7 @@ Imports System.Drawing
 Partial Public Class DF
 
 
-    Public Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal txtTarget As NumericUpDown) As SqlParameter
+    Public Overloads Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal txtTarget As NumericUpDown) As SqlParameter
         Try
             If dritem IsNot Nothing Then
                 txtTarget.Value = fnFormatDate(CDate(dritem(txtTarget.Name.Substring(3, txtTarget.Name.Length - 3).ToString).ToString))
@@ -24,7 +24,7 @@ Partial Public Class DF
 
     End Function
 
-    Public Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal txtTarget As Label) As SqlParameter
+    Public Overloads Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal txtTarget As Label) As SqlParameter
         Try
             If dritem IsNot Nothing Then
                 txtTarget.Text = dritem(txtTarget.Name.Substring(3, txtTarget.Name.Length - 3).ToString).ToString
@@ -44,7 +44,7 @@ Partial Public Class DF
     ''' column Gender, value M. A name without "_" throws. The parameter name comes from the first
     ''' button, so at least one must be passed.
     ''' </summary>
-    Public Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal ParamArray rdoTarget() As RadioButton) As SqlParameter
+    Public Overloads Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal ParamArray rdoTarget() As RadioButton) As SqlParameter
         Try
             If dritem IsNot Nothing Then
                 For Each rdoitem As RadioButton In rdoTarget
@@ -225,7 +225,7 @@ Partial Public Class DF
 
     End Function
 
-    Public Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal chkTarget As CheckBox) As SqlParameter
+    Public Overloads Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal chkTarget As CheckBox) As SqlParameter
         Try
             If dritem IsNot Nothing Then
                 Select Case dritem(chkTarget.Name.Substring(3, chkTarget.Name.Length - 3).ToString).ToString.ToUpper()
@@ -247,7 +247,7 @@ Partial Public Class DF
 
     End Function
 
-    Public Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal txtTarget As PriviNixPhoneValue) As SqlParameter
+    Public Overloads Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal txtTarget As PriviNixPhoneValue) As SqlParameter
         Try
             If dritem IsNot Nothing Then
                 txtTarget.Text = dritem(txtTarget.Name.Substring(3, txtTarget.Name.Length - 3).ToString).ToString
@@ -264,7 +264,7 @@ Partial Public Class DF
 
     End Function
 
-    Public Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal txtTarget As PriviNixJumin) As SqlParameter
+    Public Overloads Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal txtTarget As PriviNixJumin) As SqlParameter
         Try
             If dritem IsNot Nothing Then
                 txtTarget.Text = dritem(txtTarget.Name.Substring(3, txtTarget.Name.Length - 3).ToString).ToString
@@ -279,7 +279,7 @@ Partial Public Class DF
 
     End Function
 
-    Public Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal txtTarget As PriviNixEmailValue) As SqlParameter
+    Public Overloads Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal txtTarget As PriviNixEmailValue) As SqlParameter
         Try
             If dritem IsNot Nothing Then
                 txtTarget.Text = dritem(txtTarget.Name.Substring(3, txtTarget.Name.Length - 3).ToString).ToString
@@ -294,7 +294,7 @@ Partial Public Class DF
 
     End Function
 
-    Public Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal txtTarget As PriviNixColorSelecter) As SqlParameter
+    Public Overloads Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal txtTarget As PriviNixColorSelecter) As SqlParameter
         Try
             If dritem IsNot Nothing Then
                 ' The column must convert to Integer, so a null or non-numeric value throws and is
@@ -311,7 +311,7 @@ Partial Public Class DF
 
     End Function
 
-    Public Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal txtTarget As PriviNixColorSelecter2) As SqlParameter
+    Public Overloads Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal txtTarget As PriviNixColorSelecter2) As SqlParameter
         Try
             If dritem IsNot Nothing Then
                 txtTarget.fnSetColorArge = CInt(dritem(txtTarget.Name.Substring(3, txtTarget.Name.Length - 3).ToString).ToString)
@@ -326,12 +326,12 @@ Partial Public Class DF
 
     End Function
 
-    Public Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal cboTarget As ComboBox) As SqlParameter
+    Public Overloads Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal cboTarget As ComboBox) As SqlParameter
         ' Uses code index 0.
         Return fnSetTextFromDataRow(dritem, cboTarget, 0)
     End Function
 
-    Public Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal cboTarget As ComboBox, ByVal intCodeIndex As Integer) As SqlParameter
+    Public Overloads Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal cboTarget As ComboBox, ByVal intCodeIndex As Integer) As SqlParameter
         Try
             If dritem IsNot Nothing Then
                 Call fnSetComboIdx(cboTarget, dritem(cboTarget.Name.Substring(3, cboTarget.Name.Length - 3)).ToString, intCodeIndex)
@@ -346,7 +346,7 @@ Partial Public Class DF
 
     End Function
 
-    Public Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal dtpTarget As DateTimePicker) As SqlParameter
+    Public Overloads Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal dtpTarget As DateTimePicker) As SqlParameter
         Try
             If dritem IsNot Nothing Then
                 ' A value that is not a date, including null, leaves the picker's current value
@@ -365,7 +365,7 @@ Partial Public Class DF
 
     End Function
 
-    Public Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal dtpTarget As PriviNixDateTermPicker, ByVal blnStartDateTF As Boolean) As SqlParameter
+    Public Overloads Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal dtpTarget As PriviNixDateTermPicker, ByVal blnStartDateTF As Boolean) As SqlParameter
         Try
             If dritem IsNot Nothing Then
                 ' Column names here are fixed as StartDate and EndDate rather than taken from the

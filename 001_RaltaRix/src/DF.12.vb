@@ -78,6 +78,28 @@ Partial Public Class DF
         Selected = 3
     End Enum
 
+    ''' <summary>
+    ''' 그리드 셀 입력값 검사 형식 (0 문자열 1 숫자 2 날짜 11 숫자(,제외) 21 날짜(초제외))
+    ''' </summary>
+    Enum enCellDataType
+        [String] = 0
+        Number = 1
+        [Date] = 2
+        Phone = 3
+        TelNF = 4
+        ClearText = 5
+        JumiNo = 6
+        BirthDay = 7
+        BitCheck0 = 8
+        BitCheck0Num = 9
+        BitCheckNow = 10
+        NumberUdfmt = 11
+        BitCheckAllow = 12
+        PhoneUdfmt = 13
+        TelUdfmt = 14
+        DateSecondCut = 21
+    End Enum
+
     Enum ValidListItem
         SelectedItemsCount
         CheckedItemsCount

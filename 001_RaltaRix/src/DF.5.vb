@@ -433,7 +433,7 @@ Partial Public Class DF
 #Region "Msgbox"
     ''' <summary>
     ''' Returns True when Yes is chosen on a question, True after the completed or failed notices,
-    ''' and False for PrintInfo and PrintWarn. strAddMessage must not be Nothing because its Length
+    ''' and False for MsgEtcInformation and MsgEtcExclamation. strAddMessage must not be Nothing because its Length
     ''' is read; an empty string adds nothing, otherwise it follows a blank line.
     ''' </summary>
     Public Shared Function fnMessageBox(ByVal MsgType As MessageType, ByVal strAddMessage As String, ByVal strHeader As String) As Boolean
@@ -442,60 +442,60 @@ Partial Public Class DF
         Flag = False
 
         Select Case MsgType
-            Case MessageType.AfterDeletePerfect
+            Case MessageType.MsgCompliteDelete
                 MsgBox("삭제를 완료 하였습니다." & IIf(strAddMessage.Length > 0, vbCrLf & vbCrLf & strAddMessage, ""), _
                 MsgBoxStyle.Information, strHeader)
 
                 Flag = True
-            Case MessageType.AfterInputPerfect
+            Case MessageType.MsgCompliteInsert
                 MsgBox("입력을 완료 하였습니다." & IIf(strAddMessage.Length > 0, vbCrLf & vbCrLf & strAddMessage, ""), _
                 MsgBoxStyle.Information, strHeader)
 
                 Flag = True
-            Case MessageType.AftereditPerfect
+            Case MessageType.MsgCompliteModify
                 MsgBox("수정을 완료 하였습니다." & IIf(strAddMessage.Length > 0, vbCrLf & vbCrLf & strAddMessage, ""), _
                 MsgBoxStyle.Information, strHeader)
 
                 Flag = True
-            Case MessageType.QDeleteCheck
+            Case MessageType.MsgQuestionDelete
                 Flag = MsgBox("정말 삭제 하겠습니까?" & vbCrLf & "삭제된 정보는 복구가 불가능하니 신중히 선택하시기 바랍니다." & IIf(strAddMessage.Length > 0, vbCrLf & vbCrLf & strAddMessage, ""), _
                 MsgBoxStyle.Question + MsgBoxStyle.YesNo, strHeader) = MsgBoxResult.Yes
-            Case MessageType.QEditCheck
+            Case MessageType.MsgQuestionModify
                 Flag = MsgBox("수정 하겠습니까?" & IIf(strAddMessage.Length > 0, vbCrLf & vbCrLf & strAddMessage, ""), _
                 MsgBoxStyle.Question + MsgBoxStyle.YesNo, strHeader) = MsgBoxResult.Yes
-            Case MessageType.QSaveCheck
+            Case MessageType.MsgQuestionInsert
                 Flag = MsgBox("저장 하겠습니까?" & IIf(strAddMessage.Length > 0, vbCrLf & vbCrLf & strAddMessage, ""), _
                 MsgBoxStyle.Question + MsgBoxStyle.YesNo, strHeader) = MsgBoxResult.Yes
-            Case MessageType.DeleteFail
+            Case MessageType.MsgFailDelete
                 MsgBox("삭제를 실패 하였습니다." & IIf(strAddMessage.Length > 0, vbCrLf & vbCrLf & strAddMessage, ""), _
                 MsgBoxStyle.Information, strHeader)
 
                 Flag = True
-            Case MessageType.InputFail
+            Case MessageType.MsgFailInsert
                 MsgBox("입력을 실패 하였습니다." & IIf(strAddMessage.Length > 0, vbCrLf & vbCrLf & strAddMessage, ""), _
                 MsgBoxStyle.Information, strHeader)
 
                 Flag = True
-            Case MessageType.EditFail
+            Case MessageType.MsgFailModify
                 MsgBox("수정을 실패 하였습니다." & IIf(strAddMessage.Length > 0, vbCrLf & vbCrLf & strAddMessage, ""), _
                 MsgBoxStyle.Information, strHeader)
 
                 Flag = True
-            Case MessageType.QCancelCheck
+            Case MessageType.MsgClose
                 Flag = MsgBox("종료 하시겠습니까?" & IIf(strAddMessage.Length > 0, vbCrLf & vbCrLf & strAddMessage, ""), _
                 MsgBoxStyle.Question + MsgBoxStyle.YesNo, strHeader) = MsgBoxResult.Yes
-            Case MessageType.PrintInfo
+            Case MessageType.MsgEtcInformation
                 MsgBox(strAddMessage, _
                 MsgBoxStyle.Information, strHeader)
-            Case MessageType.PrintWarn
+            Case MessageType.MsgEtcExclamation
                 MsgBox(strAddMessage, _
                 MsgBoxStyle.Exclamation, strHeader)
-            Case MessageType.PrintYesNo
+            Case MessageType.MsgEtcQuestion
                 Flag = MsgBox(strAddMessage, _
                 MsgBoxStyle.Question + MsgBoxStyle.YesNo, strHeader) = MsgBoxResult.Yes
-            Case MessageType.DemoCheck
+            Case MessageType.MsgZDemoError
                 ' An Information box has only an OK button, so this result is never Yes and
-                ' DemoCheck always returns False.
+                ' MsgZDemoError always returns False.
                 Flag = MsgBox("데모체험에서는 사용할 수 없는 기능입니다." & IIf(strAddMessage.Length > 0, vbCrLf & vbCrLf & strAddMessage, ""), _
                               MsgBoxStyle.Information, strHeader) = MsgBoxResult.Yes
         End Select

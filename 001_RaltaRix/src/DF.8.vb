@@ -112,16 +112,16 @@ Partial Public Class DF
                 FileWrite.Write(byFileData)
 
                 Select Case OutputTarget
-                    Case enExcelOutput.eoAll
+                    Case enExcelOutput.All
                         For Each itm In TargetList.Items
                             FileWrite.Write(fnReturnExcelRowData(itm, TargetList, strExcept, ZeroWidthExceptTF))
                         Next
-                    Case enExcelOutput.eoChecked
+                    Case enExcelOutput.Checked
 
                         For Each chk In TargetList.CheckedItems
                             FileWrite.Write(fnReturnExcelRowData(chk, TargetList, strExcept, ZeroWidthExceptTF))
                         Next
-                    Case enExcelOutput.eoSelected
+                    Case enExcelOutput.Selected
                         For Each sel In TargetList.SelectedItems
                             FileWrite.Write(fnReturnExcelRowData(sel, TargetList, strExcept, ZeroWidthExceptTF))
                         Next

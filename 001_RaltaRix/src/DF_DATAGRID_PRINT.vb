@@ -331,7 +331,7 @@ Public Class DF_DATAGRID_PRINT
                             If dgvList.Rows(currNo).Cells(i).Value Is Nothing Then
                                 strText = ""
                             Else
-                                strText = JALNERO.fnFormatEnterRestore(dgvList.Rows(currNo).Cells(i).Value.ToString())
+                                strText = DF.fnFormatEnterRestore(dgvList.Rows(currNo).Cells(i).Value.ToString())
                             End If
 
                             foreBrush.Color = Color.Black

@@ -81,7 +81,7 @@ Public Class MyCode
 
     Public ReadOnly Property fnCode() As System.Collections.Hashtable
         Get
-            fnCode = aryItem
+            Return aryItem
         End Get
     End Property
     Public ReadOnly Property fnCodeRow() As System.Data.DataRow
@@ -89,7 +89,7 @@ Public Class MyCode
             fnCodeRow = drRow
         End Get
     End Property
-    Default Public Property fnCode(ByVal strKey As String) As Object
+    Public Property fnCode(ByVal strKey As String) As Object
         Set(ByVal Value As Object)
             ' In code mode the setter never creates keys; an unknown key throws, so use fnCodeAdd
             ' to add items.
@@ -127,6 +127,23 @@ Public Class MyCode
     End Property
 
 
+    Default Public Property Item(ByVal strKey As String) As Object
+        Get
+            Return fnCode(strKey)
+        End Get
+        Set(ByVal Value As Object)
+            fnCode(strKey) = Value
+        End Set
+    End Property
+    Default Public Property Item(ByVal intIndex As Integer) As Object
+        Get
+            Return fnCode(intIndex)
+        End Get
+        Set(ByVal Value As Object)
+            fnCode(intIndex) = Value
+        End Set
+    End Property
+
     Public ReadOnly Property fnCodeExists(ByVal strKey As String) As Boolean
         Get
             If blnDataRowTF Then
@@ -141,7 +158,7 @@ Public Class MyCode
     ''' Integer index resolves through aryItemItemIndex, so fnCode(1) and fnCode("1") are the same
     ''' item.
     ''' </summary>
-    Default Public Property fnCode(ByVal intIndex As Integer) As Object
+    Public Property fnCode(ByVal intIndex As Integer) As Object
         Set(ByVal Value As Object)
             If blnDataRowTF = False Then
                 If aryItemItemIndex.ContainsKey(intIndex) Then

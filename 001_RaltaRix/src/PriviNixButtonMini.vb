@@ -34,6 +34,19 @@ Public Class PriviNixButtonMini
 
     End Enum
 
+    ''' <summary>
+    ''' ButtonType 에 넣는 이미지 번호 (ButonTypeText 와 같은 값)
+    ''' </summary>
+    Public Enum ButtonTypeInt
+        TypePrev = ButonTypeText.TypePrev
+        TypeNext = ButonTypeText.TypeNext
+        TypeToday = ButonTypeText.TypeToday
+        TypeViewTerm = ButonTypeText.TypeTerm
+    End Enum
+    Public Enum ButonTypeImage
+        TypeSearch = ButonTypeText.TypeSearch
+    End Enum
+
     Public Event Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
 

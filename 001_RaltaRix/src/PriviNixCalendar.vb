@@ -480,6 +480,15 @@ Public Class PriviNixCalendar
         End If
     End Sub
 
+    ''' <summary>
+    ''' 클릭한 날짜 셀을 선택 표시하고 달력의 evCellClick 을 발생
+    ''' </summary>
+    Private Sub fnCalCellClick(ByVal sender As Object, ByVal e As System.EventArgs, ByVal dtCurrnetDate As Date)
+        If ucSelectedDay Is Nothing = False Then ucSelectedDay.fnSetUnSelectedDay()
+        ucSelectedDay = DirectCast(sender, PriviNixCalendarDay)
+        ucSelectedDay.fnSetSelectedDay()
+        RaiseEvent evCellClick(Me, e, dtCurrnetDate)
+    End Sub
     Private Sub fnCalCellDoubleClick(ByVal sender As Object, ByVal e As System.EventArgs, ByVal dtCurrnetDate As Date)
         ' Unlike evCellMouseEnter, the double-click events pass the calendar itself as sender.
         RaiseEvent evCellDoubleClick(Me, e, dtCurrnetDate)

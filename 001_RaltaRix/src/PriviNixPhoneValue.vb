@@ -200,7 +200,7 @@ Public Class PriviNixPhoneValue
 
         ' Backspace, Delete, Ctrl+C and Ctrl+V pass through, and only digits and dashes can be
         ' typed. Pasted text is not filtered here.
-        If e.KeyChar = ControlChars.Back Or e.KeyChar = ControlChars.Del _
+        If e.KeyChar = ControlChars.Back Or e.KeyChar = ChrW(127) _
            Or Asc(e.KeyChar) = 3 Or Asc(e.KeyChar) = 22 Then
 
         ElseIf Char.IsDigit(e.KeyChar) Then

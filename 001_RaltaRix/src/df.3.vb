@@ -43,36 +43,36 @@ Partial Public Class DF
 #End Region
 #Region " 날짜 포멧형식 "
     Public Shared Function fnFormatDate(ByVal dtDate As DateTime) As String
-        ' The default format writes a two-digit year, e.g. 2013-04-15 becomes "13-04-15".
+        ' The default format writes a four-digit year, e.g. 2013-04-15 becomes "2013-04-15".
         Return fnFormatDate(dtDate, DF.DateFormat.yyyyMMdd)
     End Function
     Public Shared Function fnFormatDate(ByVal dtDate As DateTime, ByVal enFormat As RaltaRix.DF.DateFormat) As String
         Dim strReturn As String = ""
         Select Case enFormat
-            Case DateFormat.YYYYMMDD
+            Case DateFormat.yyMMdd
                 strReturn = dtDate.ToString("yy-MM-dd")
-            Case DateFormat.YYYYMMDD_Time12
+            Case DateFormat.yyMMddtthhmm
                 ' tt is the culture's AM/PM designator, so this text changes with the current
                 ' culture.
                 strReturn = dtDate.ToString("yy-MM-dd tt hh:mm")
-            Case DateFormat.YYYYMMDD_Time24
+            Case DateFormat.tthhmm
                 strReturn = dtDate.ToString("tt hh:mm")
-            Case DateFormat.MMDDtHHMM
+            Case DateFormat.MMddHHmm
                 strReturn = dtDate.ToString("MM\/dd HH:mm")
             Case DateFormat.HHMM
                 strReturn = dtDate.ToString("HH:mm")
 
-            Case DateFormat.YYYY_MM_DD
+            Case DateFormat.yyyyMMdd
                 strReturn = dtDate.ToString("yyyy-MM-dd")
-            Case DateFormat.MM_DD
+            Case DateFormat.MMdd
                 strReturn = dtDate.ToString("MM-dd")
-            Case DateFormat.MMDDtHHMMSS
+            Case DateFormat.MMddHHmmss
                 strReturn = dtDate.ToString("MM\/dd HH:mm:ss")
-            Case DateFormat.YYYYMMDD_Hypen
+            Case DateFormat.YMD
                 strReturn = dtDate.ToString("yyyyMMdd")
             Case DateFormat.HHMMSS
                 strReturn = dtDate.ToString("HH:mm:ss")
-            Case DateFormat.YYYYMM_KRHangul
+            Case DateFormat.YYYYMM
                 strReturn = dtDate.ToString("yyyy년 MM월")
             Case DateFormat.MMSS
                 strReturn = dtDate.ToString("mm:ss")
@@ -82,11 +82,11 @@ Partial Public Class DF
                 strReturn = dtDate.ToString("yyyy-MM-dd HH:mm")
             Case DateFormat.YYYYMMDDHHMMSS
                 strReturn = dtDate.ToString("yyyy-MM-dd HH:mm:ss")
-            Case DateFormat.YYYY_MM_DDwW
+            Case DateFormat.yyyyMMdd_dw
                 strReturn = dtDate.ToString("yy-MM-dd") & "(" & fnFormatDateWeekday(dtDate, DF.FormatWeek.Kor) & ")"
-            Case DateFormat.MM_DDwW
+            Case DateFormat.MMdd_dw
                 strReturn = dtDate.ToString("MM-dd") & "(" & fnFormatDateWeekday(dtDate, DF.FormatWeek.Kor) & ")"
-            Case DateFormat.Smart
+            Case DateFormat.History
                 ' Comparing short date strings ignores the time of day, so any moment of today is
                 ' shown as 오늘.
                 If dtDate.ToShortDateString = Now.ToShortDateString Then
@@ -269,7 +269,7 @@ Partial Public Class DF
                 strDay(5) = "목"
                 strDay(6) = "금"
                 strDay(7) = "토"
-            Case DF.FormatWeek.KorAll 'kor
+            Case DF.FormatWeek.KorLong 'kor
                 strDay(1) = "일요일"
                 strDay(2) = "월요일"
                 strDay(3) = "화요일"
@@ -285,7 +285,7 @@ Partial Public Class DF
                 strDay(5) = "Thu"
                 strDay(6) = "Fri"
                 strDay(7) = "Sat"
-            Case DF.FormatWeek.EnglishAll
+            Case DF.FormatWeek.EngLong
                 strDay(1) = "Sunday"
                 strDay(2) = "Monday"
                 strDay(3) = "Tuesday"

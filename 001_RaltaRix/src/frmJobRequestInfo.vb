@@ -24,7 +24,7 @@ Public Class frmJobRequestInfo
     ''' <remarks></remarks>
     Private Sub fnUpdateInfo()
         '2. Screen Data 가져오기
-        dtDataTable = fnGetExecProcSELECT(blnDebugTF, strConnectString, Me.Text _
+        dtDataTable = DF.fnGetExecProcSELECT(blnDebugTF, strConnectString, Me.Text _
                     , "PJ_PublicServiceDB..USP_Program_JobRequest_SELECT_FOR_Show" _
                     , New SqlParameter("@CompanyKey", strCompanyKey) _
                     , New SqlParameter("@JobRequestIdx", intJobRequestIdx))
@@ -73,7 +73,7 @@ Public Class frmJobRequestInfo
         Try
             ' Any exception is swallowed here, so a failed call and a zero return both make fnSave
             ' return False.
-            intProcReturn = fnGetExecProcScalar(blnDebugTF, strConnectString, Me.Text _
+            intProcReturn = DF.fnGetExecProcScalar(blnDebugTF, strConnectString, Me.Text _
                         , "PJ_PublicServiceDB..USP_Program_JobRequest_Detail_UPDATE_FOR_Complite" _
                         , New SqlParameter("@JobRequestIdx", intJobRequestIdx) _
                         , New SqlParameter("@JobStatus", "D"))
@@ -171,7 +171,7 @@ Public Class frmJobRequestInfo
         Dim intProcReturn As Integer = 0
 
         Try
-            intProcReturn = fnGetExecProcScalar(blnDebugTF, strConnectString, Me.Text _
+            intProcReturn = DF.fnGetExecProcScalar(blnDebugTF, strConnectString, Me.Text _
                         , "PJ_PublicServiceDB..USP_Program_JobRequest_Detail_UPDATE_FOR_Complite" _
                         , New SqlParameter("@CompanyKey", strCompanyKey) _
                         , New SqlParameter("@JobRequestIdx", intJobRequestIdx) _
@@ -199,7 +199,7 @@ Public Class frmJobRequestInfo
         Dim intProcReturn As Integer = 0
 
         Try
-            intProcReturn = fnGetExecProcScalar(blnDebugTF, strConnectString, Me.Text _
+            intProcReturn = DF.fnGetExecProcScalar(blnDebugTF, strConnectString, Me.Text _
                         , "PJ_PublicServiceDB..USP_Program_JobRequest_Detail_UPDATE_FOR_Feedback" _
                         , New SqlParameter("@CompanyKey", strCompanyKey) _
                         , New SqlParameter("@JobRequestIdx", intJobRequestIdx) _

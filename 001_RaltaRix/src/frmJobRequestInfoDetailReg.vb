@@ -18,7 +18,7 @@ Public Class frmJobRequestInfoDetailReg
     Private Sub fnUpdateInfo()
         Dim dr As DataRow
 
-        Me.dtDataTable = fnGetExecProcSELECT(Me.blnDebugTF, strConnectString, Me.Text, _
+        Me.dtDataTable = DF.fnGetExecProcSELECT(Me.blnDebugTF, strConnectString, Me.Text, _
                               "PJ_PublicServiceDB..USP_Program_JobRequest_SELECT_FOR_Show", _
                               New SqlParameter("@CompanyKey", Me.strCompanyKey) _
                              , New SqlParameter("@JobRequestIdx", intJobRequestIdx) _
@@ -58,7 +58,7 @@ Public Class frmJobRequestInfoDetailReg
         Dim blnExists As Boolean = False
         Dim intLastIdx As Integer = 0
         Try
-            intLastIdx = fnGetExecProcScalar(Me.blnDebugTF, strConnectString, Me.Text, "PJ_PublicServiceDB..USP_Program_JobRequest_INSERT" _
+            intLastIdx = DF.fnGetExecProcScalar(Me.blnDebugTF, strConnectString, Me.Text, "PJ_PublicServiceDB..USP_Program_JobRequest_INSERT" _
                                                , New SqlParameter("@CompanyKey", strCompanyKey) _
                                                , New SqlParameter("@JobRequestIdx", Me.intJobRequestIdx) _
                                                , New SqlParameter("@JobDetailIdx", Me.intJobDetailIdx) _

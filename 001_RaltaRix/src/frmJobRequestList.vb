@@ -103,7 +103,7 @@ Public Class frmJobRequestList
         Me.Cursor = Cursors.WaitCursor
         Try
 
-            dtDataTable = fnGetExecProcSELECT( _
+            dtDataTable = DF.fnGetExecProcSELECT( _
                 False, _
                 strConnectString, _
                 Me.Text, _
@@ -166,7 +166,7 @@ Public Class frmJobRequestList
 
         intExecNo = 0
 
-        intExecNo = fnGetExecProcScalar(
+        intExecNo = DF.fnGetExecProcScalar(
             False, _
             strConnectString, _
             Me.Text, _
@@ -197,7 +197,7 @@ Public Class frmJobRequestList
         Try
 
 
-            intExecNo = fnGetExecProcScalar(
+            intExecNo = DF.fnGetExecProcScalar(
                     False, _
                     strConnectString, _
                     Me.Text, _
@@ -295,7 +295,7 @@ Public Class frmJobRequestList
 
         Try
 
-            intExecCount = fnGetExecProcScalar(
+            intExecCount = DF.fnGetExecProcScalar(
                 False, _
                 strConnectString, _
                 Me.Text, _
