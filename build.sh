@@ -1,0 +1,33 @@
+#!/usr/bin/env bash
+# One entry for the whole tree.
+#   ./build.sh          builds RaltaRix, TodayDo and the tests (net48)
+#   ./build.sh test     builds, then runs the xunit tests under Mono inside xvfb-run
+#   ./build.sh start    builds, then starts TodayDo (under xvfb-run when there is no display)
+set -euo pipefail
+cd "$(dirname "$0")"
+export MONO_IOMAP=all LANG=ko_KR.UTF-8 LC_ALL=ko_KR.UTF-8
+OUT=002_TodayDo/src/bin/Debug/net48
+TESTS=tests/TodayDo.Tests/bin/Debug/net48
+
+dotnet build TodayDo.slnx -nologo -v q -clp:ErrorsOnly
+
+case "${1:-build}" in
+  test)
+    runner=$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+    set +e
+    xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$TESTS/TodayDo.Tests.dll" -noshadow -parallel none 2>&1 | tee /tmp/todaydo-tests.log
+    rc=${PIPESTATUS[0]}
+    set -e
+    # xunit's own summary is "Total: N, Errors: E, Failed: F, Skipped: S"
+    sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' /tmp/todaydo-tests.log |
+      { read -r t e f s || { t=0; e=1; f=0; s=0; }; echo "xunit: $((t - e - f - s)) passed, $((e + f)) failed, $s skipped"; }
+    exit $rc
+    ;;
+  start)
+    cd "$OUT"
+    if [ -n "${DISPLAY:-}" ]; then exec mono TodayDo.exe; fi
+    exec xvfb-run -a -s "-screen 0 1280x1024x24" mono TodayDo.exe
+    ;;
+  build) ;;
+  *) echo "usage: $0 [build|test|start]" >&2; exit 2 ;;
+esac
