@@ -2,7 +2,7 @@
 # One entry for the whole tree.
 #   ./build.sh          builds RaltaRix, TodayDo and the tests (net48)
 #   ./build.sh test     builds, then runs the xunit tests under Mono inside xvfb-run
-#   ./build.sh start    builds, then starts TodayDo (under xvfb-run when there is no display)
+#   ./build.sh start    builds, starts the stand-ins, then TodayDo (under xvfb-run when there is no display)
 set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all LANG=ko_KR.UTF-8 LC_ALL=ko_KR.UTF-8
@@ -24,6 +24,9 @@ case "${1:-build}" in
     exit $rc
     ;;
   start)
+    # the stand-ins that TodayDo talks to (see README), unless they already run
+    (exec 3<>/dev/tcp/127.0.0.1/14330) 2>/dev/null ||
+      { mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe 14330 > /tmp/todaydo-sqlserver.log 2>&1 & sleep 1; }
     cd "$OUT"
     if [ -n "${DISPLAY:-}" ]; then exec mono TodayDo.exe; fi
     exec xvfb-run -a -s "-screen 0 1280x1024x24" mono TodayDo.exe
