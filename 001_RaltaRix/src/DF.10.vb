@@ -477,7 +477,7 @@ Partial Public Class DF
 
                     Return fnSetTextFromDataRow(dritem, CType(ctlTarget, CheckBox))
 
-                Case "AKINGPHONEVALUE"
+                Case "PRIVINIXPHONEVALUE"
 
                     Return fnSetTextFromDataRow(dritem, CType(ctlTarget, PriviNixPhoneValue))
 
@@ -485,19 +485,19 @@ Partial Public Class DF
 
                     Return fnSetTextFromDataRow(dritem, CType(ctlTarget, VistaPhone))
 
-                Case "AKINGJUMIN"
+                Case "PRIVINIXJUMIN"
 
                     Return fnSetTextFromDataRow(dritem, CType(ctlTarget, PriviNixJumin))
 
-                Case "AKINGEMAILVALUE"
+                Case "PRIVINIXEMAILVALUE"
 
                     Return fnSetTextFromDataRow(dritem, CType(ctlTarget, PriviNixEmailValue))
 
-                Case "AKINGCOLORSELECTER"
+                Case "PRIVINIXCOLORSELECTER"
 
                     Return fnSetTextFromDataRow(dritem, CType(ctlTarget, PriviNixColorSelecter))
 
-                Case "AKINGCOLORSELECTER2"
+                Case "PRIVINIXCOLORSELECTER2"
 
                     Return fnSetTextFromDataRow(dritem, CType(ctlTarget, PriviNixColorSelecter2))
 

@@ -334,7 +334,7 @@ Partial Public Class DF
                                  New SqlParameter("@MemberIdx", 0), _
                                  New SqlParameter("@MemberName", ProgramCode), _
                                  New SqlParameter("@SendDiv1", strUseDiv), _
-                                 New SqlParameter("@ProgramCode", strUseDiv), _
+                                 New SqlParameter("@ProgramCode", ProgramCode), _
                                  New SqlParameter("@Phone", PhoneNumber), _
                                  New SqlParameter("@CallBack", Sender), _
                                  New SqlParameter("@Msg", MsgText), _

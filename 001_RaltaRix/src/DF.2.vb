@@ -144,7 +144,7 @@ Partial Public Class DF
                                         ModifyDate = file.LastWriteTime
 
                                         '파일의 버전을 체크하여 업데이트항목이 있으면 실행
-                                        If Version > FileVersion And (ObjectType.ToLower = "exe" Or ObjectType.ToLower = "dll") Then
+                                        If New System.Version(Version) > New System.Version(FileVersion) And (ObjectType.ToLower = "exe" Or ObjectType.ToLower = "dll") Then
                                             UpdateProgram = True
                                         Else
                                             '파일의 수정일자를 체크하여 업데이트항목이 있으면 실행
@@ -272,7 +272,7 @@ Partial Public Class DF
                                     ModifyDate = file.LastWriteTime
 
                                     '파일의 버전을 체크하여 업데이트항목이 있으면 실행
-                                    If Version > FileVersion And (ObjectType.ToLower = "exe" Or ObjectType.ToLower = "dll") Then
+                                    If New System.Version(Version) > New System.Version(FileVersion) And (ObjectType.ToLower = "exe" Or ObjectType.ToLower = "dll") Then
                                         UpdateProgram = True
                                     Else
                                         '파일의 수정일자를 체크하여 업데이트항목이 있으면 실행
@@ -328,7 +328,7 @@ Partial Public Class DF
         Try
             If IO.File.Exists(Application.StartupPath & "\Update\AUpdaterIM.exe") = True Then
                 Dim intCheck As Integer = 0
-                Dim SelectProcess() As Process = Process.GetProcessesByName("AUpdater")
+                Dim SelectProcess() As Process = Process.GetProcessesByName("AUpdaterIM")
                 If SelectProcess.Length > 0 Then
                     SelectProcess(0).Kill()
                     SelectProcess(0).WaitForExit(5000)
@@ -387,7 +387,7 @@ Partial Public Class DF
                                         ModifyDate = file.LastWriteTime
 
                                         '파일의 버전을 체크하여 업데이트항목이 있으면 실행
-                                        If (Version > FileVersion And (FileType = "exe" Or FileType = "dll")) Or (CType(RegDate, Date) > ModifyDate And FileType <> "exe" And FileType <> "dll") Then
+                                        If (New System.Version(Version) > New System.Version(If(FileVersion, "0.0")) And (FileType = "exe" Or FileType = "dll")) Or (CType(RegDate, Date) > ModifyDate And FileType <> "exe" And FileType <> "dll") Then
                                             UpdateProgram = True
                                             Exit For
                                         End If

@@ -7,6 +7,7 @@ Public Class frmShowUpdateMemo
 
     Dim strConnectionString As String = ""
     Dim strProgramCode As String = ""
+    Dim dtStartDate As Date = Now '이 시각 이전의 내역을 읽는다
 
 #End Region
 
@@ -18,7 +19,7 @@ Public Class frmShowUpdateMemo
             dtDataTable = fnGetExecProcSELECT(False, False, strProgramCode, Me.Text, strConnectionString _
                                 , "PJ_PublicServiceDB..USP_Program_UpdateMemo_SELECT_FOR_User" _
                                 , New SqlClient.SqlParameter("@ProgramCode", strProgramCode) _
-                                , New SqlClient.SqlParameter("@StartDate", Now) _
+                                , New SqlClient.SqlParameter("@StartDate", dtStartDate) _
                                 )
 
             If dtDataTable.Rows.Count > 0 Then
@@ -26,6 +27,8 @@ Public Class frmShowUpdateMemo
                     ' Four line breaks after each note leave three blank lines before the next.
                     ' AppendText keeps earlier text, so each call adds below it.
                     txtMemo.AppendText(dr("EtcMemo").ToString & ControlChars.CrLf & ControlChars.CrLf & ControlChars.CrLf & ControlChars.CrLf)
+                    ' 더보기는 지금까지 보인 가장 오래된 내역 이전부터 읽는다.
+                    dtStartDate = CDate(dr("RegDate"))
                     i = i + 1
                 Next
             End If

@@ -9,7 +9,7 @@ Public Class frmSmsCallBackReg
     Private strCompanyTitle As String = ""
     Private intUserIdx As Integer = 0
     Private intCallBackIdx As Integer = 0
-    Private intFaleCount As Integer = 10 '인증번호 입력 제한회수
+    Private intFaleCount As Integer = 0 '인증번호 입력 실패회수
     Private strAuthNumber As String = "" '전송된 인증번호
     Private strCallBackAuthTF As Boolean = False '전화번호 인증 여부
     Private blnUserAuthTF As Boolean = False
@@ -81,6 +81,7 @@ Public Class frmSmsCallBackReg
                     lvItem = Nothing
                 Next
             End If
+            lvlistitem.fnSelectedIndex = intResult
         Catch ex As Exception
             DF.fnErrorReportNcontrol(Me.Text, ex)
         Finally
@@ -144,7 +145,7 @@ Public Class frmSmsCallBackReg
             chk = False
         End If
 
-        If chk >= 10 Then
+        If intFaleCount >= 10 Then
             '인증실패가 10회 이상될 시에 다시 인증하게 함
             mdCommonFunction.fnMessageBox(DF.MessageType.MsgEtcExclamation, "10회 이상 인증번호를 잘못 입력 하셨습니다. 인증번호를 다시 요청하세요.")
             btnAuth.Enabled = True
@@ -443,7 +444,7 @@ Public Class frmSmsCallBackReg
                 Exit Sub
             End If
 
-            Dim blnNew As Boolean = (intIdx = 0)
+            Dim blnNew As Boolean = (intCallBackIdx = 0)
             Dim strTrackLog As String = intIdx & "/" & txtCallBack.Text
             If fnSave(True) Then
                 If blnNew Then

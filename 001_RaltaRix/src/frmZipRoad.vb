@@ -210,7 +210,7 @@ Public Class frmZipRoad
                         strZipCode = iDR("ZipCode").ToString.Substring(0, 3) + "-" + iDR("ZipCode").ToString().Substring(3, 3)
 
                         Dim iLI As ListViewItem = .Items.Add(strZipCode, 0)
-                        ' The Tag wraps the whole row, and lvZip_SelectedIndexChanged reads JUSO
+                        ' The Tag wraps the whole row, and lvZip_SelectedIndexChanged reads Address
                         ' from it. Road items set no Tag, so their handler reads the subitem
                         ' instead.
                         iLI.Tag = New MyCode(strZipCode + "/" + iDR("ZipKey").ToString(), iDR)  '<--- ListItem SubItem으로 검색할 수 있도록 값 저장 로직추가~~~ 3010
@@ -348,7 +348,7 @@ Public Class frmZipRoad
                 ' This is the dashed text as displayed, so fnGetZip returns, for example,
                 ' "123-456".
                 Me.txtZip.Text = .SelectedItems(0).SubItems(0).Text
-                Me.txtAddress1.Text = MyCode.fnCtype(.SelectedItems(0))("JUSO")
+                Me.txtAddress1.Text = MyCode.fnCtype(.SelectedItems(0).Tag)("Address")
             End If
         End With
     End Sub

@@ -40,6 +40,14 @@ Public Class TdsSession
         End Try
     End Sub
 
+    ''' <summary>One line per call on standard output, which the tests read; a closed output does not stop the server.</summary>
+    Private Shared Sub Log(ByVal line As String)
+        Try
+            Console.WriteLine(line)
+        Catch ex As IOException
+        End Try
+    End Sub
+
 #Region "packets"
     Private Function ReadExact(ByVal n As Integer) As Byte()
         Dim buf(n - 1) As Byte, off As Integer = 0
@@ -149,6 +157,7 @@ Public Class TdsSession
                 r.Byte1() ' status flags
                 pars(pname.TrimStart("@"c)) = r.TypedValue()
             End While
+            Log("RPC " & proc & " " & String.Join(", ", pars.Select(Function(kv) kv.Key & "=" & If(IsDBNull(kv.Value), "NULL", kv.Value.ToString))))
             Dim result As ProcResult = db.Execute(proc.Substring(proc.LastIndexOf("."c) + 1), pars)
             For Each t As DataTable In result.Tables
                 w.Table(t) : w.Done(&HFF, &H10, &HC1, t.Rows.Count)

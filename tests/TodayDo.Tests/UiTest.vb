@@ -14,7 +14,10 @@ Public Module UiTest
         Dim texts As New List(Of String)
         Dim seen As New HashSet(Of Form)
         Dim t As New Timer With {.Interval = 150}
+        Dim blnBusy As Boolean = False
         AddHandler t.Tick, Sub()
+                               If blnBusy Then Return
+                               blnBusy = True
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
                                    If f.Modal AndAlso f.Visible Then
                                        If seen.Add(f) Then texts.Add(fnFormText(f))
@@ -22,6 +25,7 @@ Public Module UiTest
                                        If answer.HasValue Then f.DialogResult = answer.Value
                                    End If
                                Next
+                               blnBusy = False
                            End Sub
         t.Start()
         Try
@@ -54,6 +58,13 @@ Public Module UiTest
     Public Sub fnClick(ByVal ctl As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, {EventArgs.Empty})
     End Sub
+
+    ''' <summary>
+    ''' 폼의 비공개 컨트롤을 이름으로 꺼낸다.
+    ''' </summary>
+    Public Function fnCtl(Of T)(ByVal target As Object, ByVal name As String) As T
+        Return CType(fnField(target, name), T)
+    End Function
 
     ''' <summary>
     ''' 비공개 필드나 컨트롤을 이름으로 읽는다.
