@@ -43,7 +43,7 @@ Public Class TdsSession
     ''' <summary>One line per call on standard output, which the tests read; a closed output does not stop the server.</summary>
     Private Shared Sub Log(ByVal line As String)
         Try
-            Console.WriteLine(line)
+            Console.WriteLine(line.Replace(vbCr, "\r").Replace(vbLf, "\n"))
         Catch ex As IOException
         End Try
     End Sub

@@ -60,6 +60,14 @@ Public Module UiTest
     End Sub
 
     ''' <summary>
+    ''' 사용자가 입력한 것처럼 글상자의 내용을 바꾼다 (TextChanged 가 사용자 입력으로 발생).
+    ''' </summary>
+    Public Sub fnType(ByVal ctl As TextBox, ByVal strText As String)
+        ctl.Text = ""
+        ctl.SelectedText = strText
+    End Sub
+
+    ''' <summary>
     ''' 폼의 비공개 컨트롤을 이름으로 꺼낸다.
     ''' </summary>
     Public Function fnCtl(Of T)(ByVal target As Object, ByVal name As String) As T
