@@ -45,12 +45,11 @@ Public Class ListViewColumnSorter
             ' dates, then case-insensitive text.
             If IsNumeric(listviewX.SubItems(ColumnToSort).Text.Replace(",", "")) And _
                 IsNumeric(listviewY.SubItems(ColumnToSort).Text.Replace(",", "")) Then
-                ' Equal numbers or dates give -1, never 0.
-                compareResult = IIf(CType(listviewX.SubItems(ColumnToSort).Text.Replace(",", ""), Double) > _
-                    CType(listviewY.SubItems(ColumnToSort).Text.Replace(",", ""), Double), 1, -1)
+                compareResult = CType(listviewX.SubItems(ColumnToSort).Text.Replace(",", ""), Double).CompareTo( _
+                    CType(listviewY.SubItems(ColumnToSort).Text.Replace(",", ""), Double))
             ElseIf IsDate(listviewX.SubItems(ColumnToSort).Text) And IsDate(listviewY.SubItems(ColumnToSort).Text) Then
-                compareResult = IIf(CType(listviewX.SubItems(ColumnToSort).Text, DateTime) > _
-                    CType(listviewY.SubItems(ColumnToSort).Text, DateTime), 1, -1)
+                compareResult = CType(listviewX.SubItems(ColumnToSort).Text, DateTime).CompareTo( _
+                    CType(listviewY.SubItems(ColumnToSort).Text, DateTime))
             Else
                 compareResult = ObjectCompare.Compare(listviewX.SubItems(ColumnToSort).Text, listviewY.SubItems(ColumnToSort).Text)
             End If

@@ -154,8 +154,6 @@ Public Class PriviNixButtonMini
         If Not SetEnabled Then Exit Sub
 
         Me.BackgroundImage = Me.imgButtonsClick.Images.Item(Buttons)
-        ' Click is raised on press, not on release.
-        Call ButtonClick(sender, e)
 
     End Sub
 

@@ -69,7 +69,7 @@ Public Class PriviNixCheckList
                 For intCode As Integer = 0 To strCodeEtc.Length - 1
                     If MyCode.fnCtype(c.Tag).fnCode.Count < intCode + 1 Then
                         blnTure = False
-                        Exit Sub
+                        Exit For
                     Else
                         If MyCode.fnCtype(c.Tag)(intCode + 1) <> strCodeEtc(intCode) Then
                             blnTure = False

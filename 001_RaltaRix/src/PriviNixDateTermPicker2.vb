@@ -411,7 +411,7 @@ Public Class PriviNixDateTermPicker2
                 Case PreNextTermDiv.TermOneMonth
                     dtpEndDate.Value = dtpStartDate.Value
                 Case PreNextTermDiv.TermThreeMonth
-                    dtpEndDate.Value = dtpStartDate.Value.AddDays(2)
+                    dtpEndDate.Value = dtpStartDate.Value.AddMonths(2)
                 Case PreNextTermDiv.TermOneYear
                     dtpEndDate.Value = dtpStartDate.Value
             End Select

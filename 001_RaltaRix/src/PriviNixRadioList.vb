@@ -106,11 +106,10 @@ Public Class PriviNixRadioList
             If MyCode.fnCtype(mRdo.Tag).fnCode(0).ToString = strCode0.ToString Then
                 parmCodeTRUE = True
                 For i As Integer = 0 To strCodeEtc.Length - 1
-                    ' When an option has fewer codes than were passed, the whole search stops and
-                    ' every option stays unchecked.
+                    ' An option with fewer codes than were passed does not match.
                     If MyCode.fnCtype(mRdo.Tag).fnCode.Count < i + 1 Then
                         parmCodeTRUE = False
-                        Exit Sub
+                        Exit For
                     ElseIf MyCode.fnCtype(mRdo.Tag).fnCode(i + 1) <> strCodeEtc(i) Then
                         parmCodeTRUE = False
                         Exit For

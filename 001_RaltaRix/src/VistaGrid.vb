@@ -61,11 +61,11 @@ Public Class VistaGrid
         DATE_yyyyMMddHHmmss = 17
         DATE_yyyyMMdd_dw = 15
         DATE_MMdd_dw = 16
-        NUM_Money = 17
+        NUM_Money = 21
         NUM_INT = 19
         NUM_INTPOINT = 20
         STR_TEL = 18
-        STR_TEL_Hide = 19
+        STR_TEL_Hide = 22
     End Enum
 
     Public Shadows Property DataSource() As Object
@@ -507,7 +507,7 @@ Public Class VistaGrid
         If e.KeyCode = Keys.Space Then
             If intCheckedIndex >= 0 Then
                 For Each row As DataGridViewRow In SelectedRows
-                    DirectCast(row.Cells(intCheckedIndex), DataGridViewCheckBoxCell).Value = Not CBool(DirectCast(row.Cells(intCheckedIndex), DataGridViewCheckBoxCell).Value)
+                    DirectCast(row.Cells(intCheckedIndex), DataGridViewCheckBoxCell).Value = Not CBool(If(IsDBNull(row.Cells(intCheckedIndex).Value), False, row.Cells(intCheckedIndex).Value))
                 Next
             End If
         End If
@@ -863,7 +863,7 @@ Public Class VistaGrid
             Else
                 For Each dgr As DataGridViewRow In Rows
                     aryKey(0) = intColumnIndex
-                    aryKey(1) = dgr.Cells(intColumnIndex).Value.ToString
+                    aryKey(1) = Convert.ToString(dgr.Cells(intColumnIndex).Value)
                     If dtColumnData.Rows.Contains(aryKey) Then
                         If dtColumnData.Rows.Find(aryKey).Item("ViewTF") = False Then
                             ' The current row cannot be made invisible, so the current cell is
@@ -917,11 +917,11 @@ Public Class VistaGrid
                 For Each dgr As DataGridViewRow In Rows
                     If dgr.Visible Then
                         aryKey(0) = tempIndex
-                        aryKey(1) = dgr.Cells(tempIndex).Value.ToString
+                        aryKey(1) = Convert.ToString(dgr.Cells(tempIndex).Value)
                         If Not dtColumnData.Rows.Contains(aryKey) Then
                             dr = dtColumnData.NewRow
                             dr.Item("ColumnIndex") = tempIndex
-                            dr.Item("FiledText") = dgr.Cells(tempIndex).Value.ToString
+                            dr.Item("FiledText") = Convert.ToString(dgr.Cells(tempIndex).Value)
                             dr.Item("ViewTF") = True
                             dr.Item("ColumnDiv") = "B"
                             dr.Item("Count") = 1
@@ -949,11 +949,11 @@ Public Class VistaGrid
                 For Each dgr As DataGridViewRow In Rows
                     If Not dgr.Visible Then
                         aryKey(0) = intExceptColumn
-                        aryKey(1) = dgr.Cells(intExceptColumn).Value.ToString
+                        aryKey(1) = Convert.ToString(dgr.Cells(intExceptColumn).Value)
                         If Not dtColumnData.Rows.Contains(aryKey) Then
                             dr = dtColumnData.NewRow
                             dr.Item("ColumnIndex") = intExceptColumn
-                            dr.Item("FiledText") = dgr.Cells(intExceptColumn).Value.ToString
+                            dr.Item("FiledText") = Convert.ToString(dgr.Cells(intExceptColumn).Value)
                             dr.Item("ViewTF") = False
                             dr.Item("ColumnDiv") = "B"
                             dr.Item("Count") = 1

@@ -657,7 +657,7 @@ Public Class VistaList
             BeginUpdate()
             ' Without the filter, hidden items are only removed and cannot be brought back by
             ' fnSetFilter.
-            For Each lvi As ListViewItem In Me.CheckedItems
+            For Each lvi As ListViewItem In New ArrayList(Me.CheckedItems)
                 Me.Items.Remove(lvi)
                 If blnFilterUseTF = True Then
                     lvHideList.Items.Add(lvi)
@@ -716,7 +716,7 @@ Public Class VistaList
             Me.BeginUpdate()
             If intColumnIndex < 0 Then
                 ' view all
-                For Each lvi As ListViewItem In lvHideList.Items
+                For Each lvi As ListViewItem In New ArrayList(lvHideList.Items)
                     ' A ListViewItem belongs to one ListView at a time, so it is removed from one
                     ' list before it is added to the other.
                     lvHideList.Items.Remove(lvi)
@@ -724,7 +724,7 @@ Public Class VistaList
                 Next
             Else
                 ' hide action
-                For Each lvi As ListViewItem In Me.Items
+                For Each lvi As ListViewItem In New ArrayList(Me.Items)
                     objKey(0) = intColumnIndex
                     objKey(1) = lvi.SubItems(intColumnIndex).Text
                     If dtColumnData.Rows.Contains(objKey) Then
@@ -738,7 +738,7 @@ Public Class VistaList
 
                 ' unhide action
                 If Strings.Right(Columns(intColumnIndex).Text, 1) = "*" Then
-                    For Each lvi As ListViewItem In lvHideList.Items
+                    For Each lvi As ListViewItem In New ArrayList(lvHideList.Items)
                         objKey(0) = intColumnIndex
                         objKey(1) = lvi.SubItems(intColumnIndex).Text
                         If dtColumnData.Rows.Contains(objKey) = True Then

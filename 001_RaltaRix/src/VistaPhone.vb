@@ -212,12 +212,11 @@ Public Class VistaPhone
         MyBase.OnLeave(e)
         If AutoBackColor = True Then
             MyBase.BackColor = BackupBackColor
-            bnlUpdateTF = True
-            ' Redisplays the stored number through the Text setter on leaving, but only when
-            ' AutoBackColor is on.
-            Me.Text = strPhone
-            bnlUpdateTF = False
         End If
+        bnlUpdateTF = True
+        ' Redisplays the stored number through the Text setter on leaving.
+        Me.Text = strPhone
+        bnlUpdateTF = False
     End Sub
     ' Enabled가 변경되면 색깔 변경.
     Protected Overrides Sub OnEnabledChanged(ByVal e As System.EventArgs)

@@ -62,7 +62,8 @@ Public Class frmVistaGridFilter
                     nItem.SubItems.Add(DF.fnFormatComma(intAllCount, 2, False, False)).ForeColor = Color.Blue
                     nItem = Nothing
                 End If
-                .Items(0).Checked = blnCheckedAllTF
+                ' Only the "(모두선택)" row, added when there is no keyword, carries the all-checked state.
+                If strKeyword.Length = 0 Then .Items(0).Checked = blnCheckedAllTF
                 btnInit.Enabled = Not blnCheckedAllTF
                 .EndUpdate()
                 blnFormLoadedTF = True

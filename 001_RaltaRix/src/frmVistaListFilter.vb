@@ -61,7 +61,7 @@ Public Class frmVistaListFilter
             End If
 
             'set all selected to checkbox
-            If lvList.Items.Count > 0 Then lvList.Items(0).Checked = blnAllSelectedCheck
+            If strKeyword.Length = 0 AndAlso lvList.Items.Count > 0 Then lvList.Items(0).Checked = blnAllSelectedCheck
 
                 ' Clear filter is enabled only when some value is hidden.
                 btnInit.Enabled = Not blnAllSelectedCheck

@@ -1,0 +1,165 @@
+Imports System.Reflection
+
+''' <summary>
+''' 컨트롤(VistaGrid, VistaList, 날짜 기간, 전화번호, 버튼, 체크/라디오 목록) 의 규칙
+''' </summary>
+Public Class ControlsTests
+    Private Shared Function fnHost(ByVal ctl As Control) As Form
+        Dim frm As New Form With {.Size = New Size(700, 500)}
+        frm.Controls.Add(ctl)
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    Private Shared Sub fnCall(ByVal target As Object, ByVal strMethod As String, ByVal ParamArray args As Object())
+        Dim t As Type = target.GetType
+        Dim mi As MethodInfo = Nothing
+        While mi Is Nothing AndAlso t IsNot Nothing
+            mi = t.GetMethods(BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly).FirstOrDefault(Function(m) m.Name = strMethod AndAlso m.GetParameters.Length = args.Length)
+            t = t.BaseType
+        End While
+        mi.Invoke(target, args)
+    End Sub
+
+    <Fact>
+    Public Sub GridFormatsWholeNumbersAndDateTimesByTheirOwnFormat()
+        Dim grid As New VistaGrid With {.Dock = DockStyle.Fill}
+        Using frm = fnHost(grid)
+            grid.fnColumnsAddTextBox("Amount", "금액", 80, , VistaGrid.Format.NUM_INT)
+            grid.fnColumnsAddTextBox("RegDate", "등록일", 120, , VistaGrid.Format.DATE_yyyyMMddHHmmss)
+            grid.fnColumnsAddTextBox("Price", "가격", 80, , VistaGrid.Format.NUM_Money)
+            Dim dt As New DataTable
+            dt.Columns.Add("Amount", GetType(Integer)) : dt.Columns.Add("RegDate", GetType(Date)) : dt.Columns.Add("Price", GetType(Decimal))
+            dt.Rows.Add(1234567, New Date(2024, 5, 10, 13, 4, 5), 5000D)
+            grid.DataSource = dt
+            Assert.Equal("N0", grid.Columns("Amount").DefaultCellStyle.Format)
+            Assert.Equal("C0", grid.Columns("Price").DefaultCellStyle.Format)
+            Assert.NotEqual("C0", grid.Columns("RegDate").DefaultCellStyle.Format)
+            Assert.Equal(1234567, grid.Rows(0).Cells("Amount").Value)
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GridSpaceTogglesAnEmptyCheckCellAndFilterAcceptsTheNewRow()
+        Dim grid As New VistaGrid With {.Dock = DockStyle.Fill, .AllowUserToAddRows = True}
+        Using frm = fnHost(grid)
+            grid.fnUseFilterTF = True
+            grid.fnColumnsAddCheckBox("SelectTF", "선택")
+            grid.fnColumnsAddTextBox("Name", "이름", 80, , , False)
+            Dim dt As New DataTable
+            dt.Columns.Add("SelectTF", GetType(Boolean)) : dt.Columns.Add("Name")
+            dt.Rows.Add(DBNull.Value, "가")
+            dt.Rows.Add(True, "나")
+            grid.DataSource = dt
+            Application.DoEvents()
+            Assert.Equal(0, grid.fnCheckedIndex)
+            grid.Rows(0).Cells(0).Value = DBNull.Value
+            grid.ClearSelection()
+            grid.Rows(0).Selected = True
+            fnCall(grid, "OnKeyDown", New KeyEventArgs(Keys.Space))
+            Assert.Equal(True, grid.Rows(0).Cells(0).Value)
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OneMouseClickOnTheNextButtonMovesOnePeriod()
+        Dim picker As New PriviNixDateTermPicker
+        Using frm = fnHost(picker)
+            picker.fnSetPreNextTerm = PriviNixDateTermPicker.PreNextTermDiv.TermOneMonth
+            picker.fnSetStartDate = New Date(2024, 1, 15)
+            Dim btnNext = fnCtl(Of PriviNixButtonMini)(picker, "btnNext")
+            Dim intClicks As Integer = 0
+            AddHandler btnNext.Click, Sub(s, e) intClicks += 1
+            Dim args As New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
+            fnCall(btnNext, "OnMouseDown", args)
+            fnCall(btnNext, "OnMouseUp", args)
+            fnCall(btnNext, "OnClick", CType(args, EventArgs))
+            Assert.Equal(1, intClicks)
+            Assert.Equal(2, picker.fnGetStartDate.Month)
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ThreeMonthPeriodEndsTwoMonthsAfterItsStart()
+        For Each picker As Control In {New PriviNixDateTermPicker, CType(New PriviNixDateTermPicker2, Control)}
+            Using frm = fnHost(picker)
+                CallByName(picker, "fnSetPreNextTerm", CallType.Let, 5)
+                fnCtl(Of DateTimePicker)(picker, "dtpStartDate").Value = New Date(2024, 5, 10)
+                Assert.Equal(New Date(2024, 7, 10), fnCtl(Of DateTimePicker)(picker, "dtpEndDate").Value.Date)
+                frm.Close()
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub HiddenMiddlePhoneShowsAgainAfterLeavingWithoutColourChange()
+        Dim txt As New VistaPhone With {.fnSetHideMidTF = True, .fnSetBackColorChange = False}
+        Using frm = fnHost(txt)
+            txt.Text = "01012345678"
+            Dim strShown = txt.Text
+            fnCall(txt, "OnGotFocus", EventArgs.Empty)
+            Assert.Equal("", txt.Text)
+            fnCall(txt, "OnLeave", EventArgs.Empty)
+            Assert.Equal(strShown, txt.Text)
+            Assert.Contains("****", txt.Text)
+            Assert.Equal("01012345678", txt.fnGetOnlyNumber)
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CheckAndRadioListsFindAnOptionAfterOneWithFewerCodes()
+        Dim chk As New PriviNixCheckList
+        Dim rdo As New PriviNixRadioList With {.Top = 100}
+        Using frm = fnHost(chk)
+            frm.Controls.Add(rdo)
+            chk.fnAddCheckBox("짧은", New MyCode("짧은", "A"))
+            chk.fnAddCheckBox("긴", New MyCode("긴", "A", "2"))
+            rdo.fnAddRadio("짧은", New MyCode("짧은", "A"))
+            rdo.fnAddRadio("긴", New MyCode("긴", "A", "2"))
+            chk.fnSetCheck("A", "2")
+            rdo.fnSetCode("A", "2")
+            Dim chks = CalendarTests.fnAllControls(chk).OfType(Of CheckBox).ToList
+            Dim rdos = CalendarTests.fnAllControls(rdo).OfType(Of RadioButton).ToList
+            Assert.Equal({False, True}, chks.Select(Function(c) c.Checked).ToArray)
+            Assert.Equal({False, True}, rdos.Select(Function(c) c.Checked).ToArray)
+            frm.Close()
+        End Using
+    End Sub
+
+    Private Shared Function fnList(ByVal ParamArray values As String()) As VistaList
+        Dim lv As New VistaList With {.Dock = DockStyle.Fill, .View = View.Details, .CheckBoxes = True}
+        lv.Columns.Add("값", 100)
+        For Each v In values
+            lv.Items.Add(v).Tag = New MyCode(v, v)
+        Next
+        Return lv
+    End Function
+
+    <Fact>
+    Public Sub HidingCheckedItemsHidesEveryOne()
+        Dim lv = fnList("1", "2", "3", "4", "5", "6", "7")
+        Using frm = fnHost(lv)
+            For i As Integer = 0 To 5 : lv.Items(i).Checked = True : Next
+            fnAnswerAll(Sub() fnCall(lv, "OnClickHide", Nothing, EventArgs.Empty), DialogResult.Yes)
+            Assert.Equal({"7"}, lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SorterOrdersEqualValuesConsistently()
+        Dim sorter As New ListViewColumnSorter With {.fnSortColumn = 0, .fnOrder = SortOrder.Ascending}
+        Dim a As New ListViewItem("10") With {.Tag = New MyCode("a")}
+        Dim b As New ListViewItem("10") With {.Tag = New MyCode("b")}
+        Dim c As New ListViewItem("2024-01-01") With {.Tag = New MyCode("c")}
+        Assert.Equal(0, sorter.Compare(a, a))
+        Assert.Equal(0, sorter.Compare(a, b))
+        Assert.Equal(0, sorter.Compare(c, c))
+        Assert.True(sorter.Compare(New ListViewItem("9") With {.Tag = New MyCode("d")}, a) < 0)
+    End Sub
+End Class
