@@ -152,6 +152,24 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
+    Public Sub FilterKeywordSearchKeepsEachValuesOwnCheck()
+        Dim dt As New DataTable
+        dt.Columns.Add("ColumnIndex", GetType(Integer)) : dt.Columns.Add("FiledText") : dt.Columns.Add("ViewTF", GetType(Boolean)) : dt.Columns.Add("Count", GetType(Integer))
+        dt.PrimaryKey = {dt.Columns(0), dt.Columns(1)}
+        dt.Rows.Add(0, "가나", False, 1) : dt.Rows.Add(0, "나다", True, 2) : dt.Rows.Add(0, "라마", True, 1)
+        For Each frm As Form In {CType(New frmVistaListFilter(fnList("가나"), 0, dt), Form), New frmVistaGridFilter(New VistaGrid, 0, dt)}
+            frm.Show()
+            Application.DoEvents()
+            Dim lv = fnCtl(Of ListView)(frm, "lvList")
+            Assert.Equal("(모두선택)", lv.Items(0).Text)
+            Assert.False(lv.Items(0).Checked)
+            fnCall(frm, "fnUpdateList", "다")
+            Assert.Equal({"나다:True"}, lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & ":" & i.Checked).ToArray)
+            frm.Close()
+        Next
+    End Sub
+
+    <Fact>
     Public Sub SorterOrdersEqualValuesConsistently()
         Dim sorter As New ListViewColumnSorter With {.fnSortColumn = 0, .fnOrder = SortOrder.Ascending}
         Dim a As New ListViewItem("10") With {.Tag = New MyCode("a")}
