@@ -75,6 +75,8 @@ Public Class ClsUserConnection
             SyncLock ns
                 BytesRead = client.GetStream.EndRead(ar)
             End SyncLock
+            ' 0 bytes: the peer has closed the connection, so nothing more is read.
+            If BytesRead = 0 Then Exit Sub
 
             Dim receivedText As String = Encoding.UTF8.GetString(readBuffer, 0, BytesRead)
 

@@ -10,7 +10,7 @@ Partial Public Class DF
     Public Overloads Shared Function fnSetTextFromDataRow(ByVal dritem As DataRow, ByVal txtTarget As NumericUpDown) As SqlParameter
         Try
             If dritem IsNot Nothing Then
-                txtTarget.Value = fnFormatDate(CDate(dritem(txtTarget.Name.Substring(3, txtTarget.Name.Length - 3).ToString).ToString))
+                txtTarget.Value = CDec(dritem(txtTarget.Name.Substring(3, txtTarget.Name.Length - 3).ToString))
                 Return Nothing
             Else
                 Return New SqlParameter("@" & txtTarget.Name.Substring(3, txtTarget.Name.Length - 3).ToString, txtTarget.Value)
@@ -454,9 +454,9 @@ Partial Public Class DF
                     Case Else
                         strBirthYear = strJumin.Substring(0, 2)
                         ' For any other seventh digit the century is guessed: years up to the last
-                        ' two digits of the current year go to the 2000s and later ones to the
+                        ' two digits of the reference year go to the 2000s and later ones to the
                         ' 1900s.
-                        If 1900 + CInt(strBirthYear) <= Now.Year - 100 Then
+                        If 1900 + CInt(strBirthYear) <= intNowYear - 100 Then
                             strBirthYear = "20" & strBirthYear
                         Else
                             strBirthYear = "19" & strBirthYear
@@ -475,7 +475,7 @@ Partial Public Class DF
                     strBirthYear = "19" & strBirthYear
                 End If
 
-                intAge = Now.Year - CInt(strBirthYear)
+                intAge = intNowYear - CInt(strBirthYear)
 
             Else
                 ' Input shorter than six digits gives 0. A non-numeric year makes CInt throw,

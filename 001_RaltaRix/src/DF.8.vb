@@ -461,7 +461,7 @@ Partial Public Class DF
         Catch
         Finally
         End Try
-        fnExcelOutput(lstvTarget, strFileName)
+        Return fnExcelOutput(lstvTarget, strFileName)
     End Function
 
 
@@ -539,7 +539,7 @@ Partial Public Class DF
                                 strColSpanName = strName.Split("_"c)(col)
 
                                 For j = row + 1 To dgvList.Columns.Count - 1
-                                    If strColSpanName = dgvList.Columns(j).HeaderText.Split("_"c)(col) Then
+                                    If dgvList.Columns(j).HeaderText.Split("_"c).Length > col AndAlso strColSpanName = dgvList.Columns(j).HeaderText.Split("_"c)(col) Then
                                         intMergeCnt = intMergeCnt + 1
                                         ' Advances the outer column index past merged columns, so
                                         ' each merged group is emitted once with colspan =

@@ -30,7 +30,8 @@ Partial Public Class DF
                 If InStr(strExcept, TargetList.Columns(intI).HeaderText) = 0 Then
                     ' Hidden columns are always left out. Zero-width columns are left out only
                     ' when ZeroWidthExceptTF is set.
-                    If ((Not ZeroWidthExceptTF) Or (ZeroWidthExceptTF And TargetList.Columns(intI).Width > 0)) And TargetList.Columns(intI).Visible Then
+                    ' The "SelectTF" check column is left out, as the header row leaves it out.
+                    If ((Not ZeroWidthExceptTF) Or (ZeroWidthExceptTF And TargetList.Columns(intI).Width > 0)) And TargetList.Columns(intI).Visible And TargetList.Columns(intI).Name <> "SelectTF" Then
                         ' A cell whose Value is Nothing throws here, and the whole row then comes
                         ' back as an empty array.
                         strCell = "<td>" & dgvItem.Cells(intI).Value.ToString.Replace("<", "&lt;").Replace(">", "&gt;") & "</td>"
@@ -530,7 +531,7 @@ Partial Public Class DF
         Dim ds As DataSet
 
         Dim sn As String = strSheetName
-        strFileName = strFileName.Replace(" ", " ")
+        strFileName = strFileName.Replace(" ", "")
 
         If strFileName.Length = 0 Then
             sd1.FileName = Now.ToString("yyyyMMdd") & ".xls"
@@ -586,8 +587,8 @@ Partial Public Class DF
         End Try
 
         ' When the dialog was shown, the path chosen there is passed on instead of the original
-        ' name.
-        Return fnExcelOutput(ds, strFileName, blnDirectTF, True, True, True)
+        ' name, as a direct write so that no second dialog is asked.
+        Return fnExcelOutput(ds, strFileName, True, True, True, True)
     End Function
 
 End Class

@@ -328,7 +328,7 @@ Partial Public Class DF
             For Each ts As Char In Value.ToCharArray '암호화할 문자열을
                 TempSTR = ts '한글자씩 
                 TempSTR = CStr(Asc(TempSTR) + Asc(KeyArr(KeySTRVal))) ' 암호화 + 키문자열 한글자 를 비교하여
-                KeySTR = KeySTR & TempSTR.PadRight(3, "0"c) '암호화  키값을 통합
+                KeySTR = KeySTR & TempSTR.PadLeft(3, "0"c) '암호화  키값을 통합
                 KeySTRVal = KeySTRVal + 1 ' 키인덱스 번호 
 
             Next ts

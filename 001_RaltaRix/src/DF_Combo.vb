@@ -800,11 +800,11 @@ Public Class DF_Combo
         Dim StartDate As Date
         Dim EndDate As Date
         Try
-            ' Only the exact text "모든월" selects a whole-year range; every other text must convert
-            ' to a month number. A month list built with a non-empty strMonthName shows text such
+            ' Only the exact text "월선택", the leading entry of fnSetComboMonth, selects a whole-year
+            ' range; every other text must convert to a month number. A month list built with a non-empty strMonthName shows text such
             ' as "3" followed by that suffix, which does not convert, so the Date constructor
             ' throws and the error is wrapped.
-            If cboComboMonth.Text = "모든월" Then
+            If cboComboMonth.Text = "월선택" Then
                 ' The end date is the first day of the next period, so the range is meant to be
                 ' used as start-inclusive and end-exclusive. Example: month 12 gives the 1st of
                 ' December through the 1st of January of the following year.
@@ -989,7 +989,7 @@ Public Class DF_Combo
             cboCombo.Items.Add(New MyCode("4Bit", 4))
             cboCombo.Items.Add(New MyCode("3Bit", 3))
             cboCombo.Items.Add(New MyCode("2Bit", 2))
-            cboCombo.Items.Add(New MyCode("1Bit", 2))
+            cboCombo.Items.Add(New MyCode("1Bit", 1))
         Catch ex As Exception
             Throw New Exception("DF_Combo:fnSetComboSerialPortDataBit" & ex.Message & vbCrLf, ex)
         Finally

@@ -41,7 +41,14 @@ Public Module DF_DATE
     ''' <returns>변환년월일문자 ""</returns>
     Private Function fnGetDateChange(ByVal LunarDate As String, ByVal SolarDate As String) As String
         Dim strChange As String = ""
-
+        Try
+            If LunarDate.Length > 0 Then
+                strChange = fnGetMoon2Sun(CDate(LunarDate)).ToString("yyyy-MM-dd")
+            ElseIf SolarDate.Length > 0 Then
+                strChange = fnGetSun2Moon(CDate(SolarDate)).ToString("yyyy-MM-dd")
+            End If
+        Catch ex As Exception
+        End Try
         Return strChange
 
     End Function
@@ -394,7 +401,7 @@ Public Module DF_DATE
                     Select Case strBirthday.Split("/"c).Length - 2
                         Case 1
 
-                            If (IsNumeric(strBirthday.Split("/")(0)) And IsNumeric(strBirthday.Split("/")(1)) And IsNumeric(strBirthday.Split("/")(1))) = True Then
+                            If (IsNumeric(strBirthday.Split("/")(0)) And IsNumeric(strBirthday.Split("/")(1)) And IsNumeric(strBirthday.Split("/")(2))) = True Then
                                 ' Four hours are taken off the current time, so before 04:00 the
                                 ' previous day's lunar date is the one compared.
                                 If (CType(strBirthday.Split("/")(1), Integer) = CType((fnGetSol2Lun(Now.AddHours(-4))).Split("-")(1), Integer)) And (CType(strBirthday.Split("/")(2), Integer) = CType((fnGetSol2Lun(Now.AddHours(-4))).Split("-")(2), Integer)) Then

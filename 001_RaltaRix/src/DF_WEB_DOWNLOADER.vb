@@ -29,9 +29,9 @@ Public Class DF_WEB_DOWNLOADER
     Public Function fnDownLoad(ByVal SaveFile As String, ByVal DownURL As String) As Integer
         Dim strDownFileName, strDownURL, strSaveFileName, strSavePath As String
         strDownFileName = DownURL.Split("/"c)(DownURL.Split("/"c).Length() - 1)
-        strDownURL = DownURL.Replace(strDownFileName, "")
+        strDownURL = DownURL.Substring(0, DownURL.Length - strDownFileName.Length)
         strSaveFileName = SaveFile.Split("\"c)(SaveFile.Split("\"c).Length() - 1)
-        strSavePath = SaveFile.Replace(strSaveFileName, "")
+        strSavePath = SaveFile.Substring(0, SaveFile.Length - strSaveFileName.Length)
         Return fnDownLoad(strSavePath, strSaveFileName, strDownURL, strDownFileName)
     End Function
 
@@ -55,7 +55,7 @@ Public Class DF_WEB_DOWNLOADER
 
             If DownFilePath.Length > 0 Then
                 vLastChar = Right(DownFilePath, 1)
-                If vLastChar <> "\" And vLastChar <> "/" Then DownFilePath &= "\"
+                If vLastChar <> "\" And vLastChar <> "/" Then DownFilePath &= "/"
             End If
 
 
