@@ -461,7 +461,8 @@ Partial Public Class DF
         Catch
         Finally
         End Try
-        Return fnExcelOutput(lstvTarget, strFileName)
+        fnExcelOutput(lstvTarget, strFileName)
+        Return True
     End Function
 
 
