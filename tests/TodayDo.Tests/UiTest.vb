@@ -18,14 +18,17 @@ Public Module UiTest
         AddHandler t.Tick, Sub()
                                If blnBusy Then Return
                                blnBusy = True
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-                                   If f.Modal AndAlso f.Visible Then
-                                       If seen.Add(f) Then texts.Add(fnFormText(f))
-                                       Dim answer = onModal(f)
-                                       If answer.HasValue Then f.DialogResult = answer.Value
-                                   End If
-                               Next
-                               blnBusy = False
+                               Try
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                       If f.Modal AndAlso f.Visible Then
+                                           If seen.Add(f) Then texts.Add(fnFormText(f))
+                                           Dim answer = onModal(f)
+                                           If answer.HasValue Then f.DialogResult = answer.Value
+                                       End If
+                                   Next
+                               Finally
+                                   blnBusy = False
+                               End Try
                            End Sub
         t.Start()
         Try
