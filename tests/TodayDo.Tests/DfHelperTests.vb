@@ -160,4 +160,27 @@ Public Class DfHelperTests
             Assert.Equal({"안녕"}, lines)
         End SyncLock
     End Sub
+
+    <Fact>
+    Public Sub DownloaderSavesTheFileNamedAtTheEndOfTheAddress()
+        Dim listener As New Net.HttpListener
+        Dim intPort As Integer = 18080 + New Random().Next(1000)
+        listener.Prefixes.Add("http://127.0.0.1:" & intPort & "/")
+        listener.Start()
+        Dim strAsked As String = ""
+        listener.BeginGetContext(Sub(ar)
+                                     Dim ctx = listener.EndGetContext(ar)
+                                     strAsked = ctx.Request.Url.AbsolutePath
+                                     Dim b = Text.Encoding.UTF8.GetBytes("내려받은 내용")
+                                     ctx.Response.OutputStream.Write(b, 0, b.Length)
+                                     ctx.Response.Close()
+                                 End Sub, Nothing)
+        Dim strDir = Path.Combine(Path.GetTempPath, "todaydo-dl", "files")
+        Directory.CreateDirectory(strDir)
+        Dim intBytes = New DF_WEB_DOWNLOADER().fnDownLoad(strDir & "\files", "http://127.0.0.1:" & intPort & "/files/files")
+        listener.Stop()
+        Assert.Equal("/files/files", strAsked)
+        Assert.Equal("내려받은 내용", File.ReadAllText(Path.Combine(strDir, "files")))
+        Assert.Equal(Text.Encoding.UTF8.GetByteCount("내려받은 내용"), intBytes)
+    End Sub
 End Class
