@@ -27,6 +27,12 @@ case "${1:-build}" in
     # the stand-ins that TodayDo talks to (see README), unless they already run
     (exec 3<>/dev/tcp/127.0.0.1/14330) 2>/dev/null ||
       { mono stubs/SqlServer/bin/Debug/net48/SqlServer.exe 14330 > /tmp/todaydo-sqlserver.log 2>&1 & sleep 1; }
+    (exec 3<>/dev/tcp/127.0.0.1/18080) 2>/dev/null ||
+      { mono stubs/WebServer/bin/Debug/net48/WebServer.exe 18080 > /tmp/todaydo-webserver.log 2>&1 & sleep 1; }
+    # the web services' fixed addresses are answered by the web stand-in, used as the proxy
+    export http_proxy=http://127.0.0.1:18080 no_proxy=127.0.0.1,localhost
+    # the updater stand-ins sit beside the program, where the code starts them
+    cp stubs/AUpdater/bin/Debug/net48/AUpdater.exe stubs/AUpdaterIM/bin/Debug/net48/AUpdaterIM.exe "$OUT"/
     cd "$OUT"
     if [ -n "${DISPLAY:-}" ]; then exec mono TodayDo.exe; fi
     exec xvfb-run -a -s "-screen 0 1280x1024x24" mono TodayDo.exe

@@ -426,7 +426,8 @@
 
 	    Me.Cursor = Cursors.WaitCursor
 
-			Dim RecvData As String = ""
+			' DF.fnValidRealName 과 같은 실명확인 주소에 이름과 번호를 넘긴다.
+			Dim RecvData As String = "http://www.namecheck-service.example/NameService/Service/ClientNameCheck.asp?Name=" & DF.fnEncodingChageURLto(strNAME) & "&Jumin=" & strJuminNum.Replace("-", "")
 
 			RecvDataSet.ReadXml(RecvData)
 

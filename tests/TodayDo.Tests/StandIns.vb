@@ -27,6 +27,23 @@ Public Module StandIns
         Return "Data Source=127.0.0.1,14331;Initial Catalog=PJ_PublicServiceDB;User ID=todaydo;Password=todaydo"
     End Function
 
+    Private procWeb As Process
+    Private ReadOnly lstWebLog As New List(Of String)
+
+    ''' <summary>
+    ''' stubs/WebServer 를 127.0.0.1:18081 에 띄우고, 프로그램이 http_proxy 로 그러듯 모든 웹 요청을 그리로 보낸다
+    ''' (이 기계의 주소는 바로 간다).
+    ''' </summary>
+    Public Sub fnWebServer()
+        SyncLock objLock
+            If procWeb Is Nothing Then
+                procWeb = fnStart(Path.Combine(strRepoRoot, "stubs", "WebServer", "bin", "Debug", "net48", "WebServer.exe"), "18081", lstWebLog)
+                fnWaitForPort(18081)
+                Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:18081", True)
+            End If
+        End SyncLock
+    End Sub
+
     ''' <summary>
     ''' SQL 대역이 받은 저장 프로시저 호출 기록 ("RPC 이름 인자=값, ...")
     ''' </summary>
