@@ -210,13 +210,13 @@ Public Class DF_DATAGRID_PRINT
             End Try
 
             If bWayWidth Then
-                ' HardMarginY is in hundredths of an inch, and 0.254 converts it to millimetres
+                ' HardMarginX and HardMarginY are in hundredths of an inch, and 0.254 converts them to millimetres
                 ' (25 → 6.35 mm). The offset is subtracted because drawing in millimetres starts
                 ' at the printable-area corner, not the paper edge.
-                XYPOS_X = 20 - (pd.DefaultPageSettings.HardMarginY * 0.254)
+                XYPOS_X = 20 - (pd.DefaultPageSettings.HardMarginX * 0.254)
                 XYPOS_Y = 25 - (pd.DefaultPageSettings.HardMarginY * 0.254)
             Else
-                XYPOS_X = 10 - (pd.DefaultPageSettings.HardMarginY * 0.254)
+                XYPOS_X = 10 - (pd.DefaultPageSettings.HardMarginX * 0.254)
                 XYPOS_Y = 35 - (pd.DefaultPageSettings.HardMarginY * 0.254)
             End If
 
@@ -249,10 +249,10 @@ Public Class DF_DATAGRID_PRINT
             If isPrintSettingTF Then
                 pPrintDialog.Document = pd
                 If bWayWidth Then
-                    XYPOS_X = 20 - (pd.DefaultPageSettings.HardMarginY * 0.254)
+                    XYPOS_X = 20 - (pd.DefaultPageSettings.HardMarginX * 0.254)
                     XYPOS_Y = 25 - (pd.DefaultPageSettings.HardMarginY * 0.254)
                 Else
-                    XYPOS_X = 10 - (pd.DefaultPageSettings.HardMarginY * 0.254)
+                    XYPOS_X = 10 - (pd.DefaultPageSettings.HardMarginX * 0.254)
                     XYPOS_Y = 35 - (pd.DefaultPageSettings.HardMarginY * 0.254)
                 End If
 
@@ -261,10 +261,10 @@ Public Class DF_DATAGRID_PRINT
                 End If
             Else
                 If bWayWidth Then
-                    XYPOS_X = 20 - (pd.DefaultPageSettings.HardMarginY * 0.254)
+                    XYPOS_X = 20 - (pd.DefaultPageSettings.HardMarginX * 0.254)
                     XYPOS_Y = 25 - (pd.DefaultPageSettings.HardMarginY * 0.254)
                 Else
-                    XYPOS_X = 10 - (pd.DefaultPageSettings.HardMarginY * 0.254)
+                    XYPOS_X = 10 - (pd.DefaultPageSettings.HardMarginX * 0.254)
                     XYPOS_Y = 35 - (pd.DefaultPageSettings.HardMarginY * 0.254)
                 End If
                 pd.Print()
@@ -346,7 +346,7 @@ Public Class DF_DATAGRID_PRINT
                                     strFormatAgin.Alignment = StringAlignment.Near
                                 End If
                             Else
-                                Select Case dgvList.Rows(currNo).Cells(i).Style.Alignment
+                                Select Case dgvList.Rows(currNo).Cells(i).InheritedStyle.Alignment
                                     Case DataGridViewContentAlignment.TopCenter, _
                                             DataGridViewContentAlignment.MiddleCenter, _
                                              DataGridViewContentAlignment.BottomCenter

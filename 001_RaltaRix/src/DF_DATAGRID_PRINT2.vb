@@ -214,15 +214,15 @@ Public Class DF_DATAGRID_PRINT2
 
             End Try
             If bInWayWidth = True Then
-                ' HardMarginY is in hundredths of an inch, and multiplying by 0.254 gives
+                ' HardMarginX and HardMarginY are in hundredths of an inch, and multiplying by 0.254 gives
                 ' millimetres (25 gives 6.35 mm). The PrintPage origin sits at the hard margin, so
                 ' subtracting it keeps the table at a fixed distance from the paper edge. This
                 ' must run before the preview or Print, because pd_PrintPage reads XYPOS_X and
                 ' XYPOS_Y.
-                XYPOS_X = 15 - pd.DefaultPageSettings.HardMarginY * 0.254
+                XYPOS_X = 15 - pd.DefaultPageSettings.HardMarginX * 0.254
                 XYPOS_Y = 10 - pd.DefaultPageSettings.HardMarginY * 0.254
             Else
-                XYPOS_X = 10 - pd.DefaultPageSettings.HardMarginY * 0.254
+                XYPOS_X = 10 - pd.DefaultPageSettings.HardMarginX * 0.254
                 XYPOS_Y = 15 - pd.DefaultPageSettings.HardMarginY * 0.254
             End If
             ppv.WindowState = FormWindowState.Maximized
@@ -253,10 +253,10 @@ Public Class DF_DATAGRID_PRINT2
         Try
             If isPrintSettingTF = True Then
                 If bInWayWidth = True Then
-                    XYPOS_X = 15 - pd.DefaultPageSettings.HardMarginY * 0.254
+                    XYPOS_X = 15 - pd.DefaultPageSettings.HardMarginX * 0.254
                     XYPOS_Y = 10 - pd.DefaultPageSettings.HardMarginY * 0.254
                 Else
-                    XYPOS_X = 10 - pd.DefaultPageSettings.HardMarginY * 0.254
+                    XYPOS_X = 10 - pd.DefaultPageSettings.HardMarginX * 0.254
                     XYPOS_Y = 15 - pd.DefaultPageSettings.HardMarginY * 0.254
                 End If
 
@@ -266,10 +266,10 @@ Public Class DF_DATAGRID_PRINT2
                 End If
             Else
                 If bInWayWidth = True Then
-                    XYPOS_X = 15 - pd.DefaultPageSettings.HardMarginY * 0.254
+                    XYPOS_X = 15 - pd.DefaultPageSettings.HardMarginX * 0.254
                     XYPOS_Y = 10 - pd.DefaultPageSettings.HardMarginY * 0.254
                 Else
-                    XYPOS_X = 10 - pd.DefaultPageSettings.HardMarginY * 0.254
+                    XYPOS_X = 10 - pd.DefaultPageSettings.HardMarginX * 0.254
                     XYPOS_Y = 15 - pd.DefaultPageSettings.HardMarginY * 0.254
                 End If
 
@@ -330,6 +330,8 @@ Public Class DF_DATAGRID_PRINT2
             sngColumnWidth = 0
             sngColumnX = 0
             blnPageCategory = True
+            ' Every page, the first too, starts at the top margin as shifted for the printer.
+            sngPosY = XYPOS_Y
             ev.Graphics.PageUnit = GraphicsUnit.Millimeter
             ' Rows keep being added while the top of the next row is above sngEndHeight plus one
             ' row height, and stop after the last grid row.
@@ -445,7 +447,8 @@ Public Class DF_DATAGRID_PRINT2
                 sbrsldForecolor = New SolidBrush(Color.Black)
                 '데이터 출력
                 For i = 0 To dgvList.Columns.Count - 1
-                    If dgvList.Columns(i).Visible = True And Not dgvList.Columns(i).Name = "SelectTF" Then
+                    ' A cell that a merged cell has absorbed (vbNullChar) is not drawn again.
+                    If dgvList.Columns(i).Visible = True And Not dgvList.Columns(i).Name = "SelectTF" And Not dgvList.Rows(intLineCurrent).Cells(i).Value Is vbNullChar Then
                         sngColumnWidth = dgvList.Columns(i).Width
                         ' Following cells whose Value Is vbNullChar (compared by reference) widen
                         ' this cell to span their columns.
@@ -561,7 +564,6 @@ Public Class DF_DATAGRID_PRINT2
                 ev.HasMorePages = True
             Else
                 ev.HasMorePages = False
-                intPageCount = 0
                 intPageCurrent = 1
                 intLineCurrent = 0
             End If

@@ -229,10 +229,10 @@ Public Class DF_LIST_PRINT
                 ' area, so subtracting it measures positions from the paper edge. Recomputing
                 ' from the fixed 20/25 (or 10/35) on each call keeps repeated calls from
                 ' drifting.
-                XYPOS_X = 20 - (pd.DefaultPageSettings.HardMarginY * 0.254) '프린터별 출력 1mm오차 보정
+                XYPOS_X = 20 - (pd.DefaultPageSettings.HardMarginX * 0.254) '프린터별 출력 1mm오차 보정
                 XYPOS_Y = 25 - (pd.DefaultPageSettings.HardMarginY * 0.254) '프린터별 출력 1mm오차 보정
             Else
-                XYPOS_X = 10 - (pd.DefaultPageSettings.HardMarginY * 0.254) '프린터별 출력 1mm오차 보정
+                XYPOS_X = 10 - (pd.DefaultPageSettings.HardMarginX * 0.254) '프린터별 출력 1mm오차 보정
                 XYPOS_Y = 35 - (pd.DefaultPageSettings.HardMarginY * 0.254) '프린터별 출력 1mm오차 보정
             End If
             prev.WindowState = FormWindowState.Maximized
@@ -264,10 +264,10 @@ Public Class DF_LIST_PRINT
             ' printer picked in the dialog does not change them.
             If isPrintSettingTF Then
                 If bWayWidth Then
-                    XYPOS_X = 20 - (pd.DefaultPageSettings.HardMarginY * 0.254)   '프린터별 출력 1mm오차 보정
+                    XYPOS_X = 20 - (pd.DefaultPageSettings.HardMarginX * 0.254)   '프린터별 출력 1mm오차 보정
                     XYPOS_Y = 25 - (pd.DefaultPageSettings.HardMarginY * 0.254)   '프린터별 출력 1mm오차 보정
                 Else
-                    XYPOS_X = 10 - (pd.DefaultPageSettings.HardMarginY * 0.254)   '프린터별 출력 1mm오차 보정
+                    XYPOS_X = 10 - (pd.DefaultPageSettings.HardMarginX * 0.254)   '프린터별 출력 1mm오차 보정
                     XYPOS_Y = 35 - (pd.DefaultPageSettings.HardMarginY * 0.254)   '프린터별 출력 1mm오차 보정
                 End If
                 pdlg.Document = pd
@@ -277,10 +277,10 @@ Public Class DF_LIST_PRINT
                 End If
             Else
                 If bWayWidth Then
-                    XYPOS_X = 20 - (pd.DefaultPageSettings.HardMarginY * 0.254)   '프린터별 출력 1mm오차 보정
+                    XYPOS_X = 20 - (pd.DefaultPageSettings.HardMarginX * 0.254)   '프린터별 출력 1mm오차 보정
                     XYPOS_Y = 25 - (pd.DefaultPageSettings.HardMarginY * 0.254)   '프린터별 출력 1mm오차 보정
                 Else
-                    XYPOS_X = 10 - (pd.DefaultPageSettings.HardMarginY * 0.254)   '프린터별 출력 1mm오차 보정
+                    XYPOS_X = 10 - (pd.DefaultPageSettings.HardMarginX * 0.254)   '프린터별 출력 1mm오차 보정
                     XYPOS_Y = 35 - (pd.DefaultPageSettings.HardMarginY * 0.254)   '프린터별 출력 1mm오차 보정
                 End If
                 pd.Print()

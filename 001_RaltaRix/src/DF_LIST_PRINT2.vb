@@ -662,13 +662,12 @@ Public Class DF_LIST_PRINT2
 
             ' Rows remain, so ask for another page. Otherwise reset the page and row counters so
             ' the same instance can run again from page 1, for example printing after a preview.
-            ' The page count is also zeroed here.
+            ' The page count stays, as the next run has the same pages.
             If intLineCurrent <= intLineAll Then
                 intPageCurrent += 1
                 ev.HasMorePages = True
             Else
                 ev.HasMorePages = False
-                intPageCount = 0
                 intPageCurrent = 1
                 intLineCurrent = 0
 

@@ -46,6 +46,7 @@ Public Class DF_PRINT_TAXPAPER
 
     '생성자
     Public Sub New(ByVal isInTaxPaper As Boolean)
+        isTaxPaper = isInTaxPaper
         Call InintPrint()
 
     End Sub
