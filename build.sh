@@ -11,6 +11,15 @@ TESTS=tests/TodayDo.Tests/bin/Debug/net48
 
 dotnet build TodayDo.slnx -nologo -v q -clp:ErrorsOnly
 
+# the printer: CUPS with cups-pdf as the default destination "PDF" (prints land in ~/PDF)
+start_printer() {
+  command -v cupsd >/dev/null || return 0
+  pgrep -x cupsd >/dev/null || { cupsd; sleep 1; }
+  lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -E -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd 2>/dev/null
+  lpadmin -d PDF
+}
+start_printer
+
 case "${1:-build}" in
   test)
     runner=$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)

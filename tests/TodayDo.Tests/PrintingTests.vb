@@ -1,0 +1,129 @@
+Imports System.Drawing.Printing
+Imports System.IO
+
+''' <summary>
+''' 인쇄 클래스들을 이 기계의 프린터 (CUPS 의 cups-pdf, 기본 프린터 PDF) 로 찍고 PDF 의 글자를 읽는다.
+''' </summary>
+Public Class PrintingTests
+    Private Shared ReadOnly strPdfDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+
+    ''' <summary>
+    ''' print 가 찍은 PDF 의 글자 (pdftotext)
+    ''' </summary>
+    Public Shared Function fnPrintedText(ByVal print As Action) As String
+        Directory.CreateDirectory(strPdfDir)
+        Dim before = New HashSet(Of String)(Directory.GetFiles(strPdfDir))
+        print()
+        Dim dtEnd = Now.AddSeconds(30)
+        Dim strPdf As String = Nothing
+        While strPdf Is Nothing AndAlso Now < dtEnd
+            Threading.Thread.Sleep(300)
+            strPdf = Directory.GetFiles(strPdfDir, "*.pdf").FirstOrDefault(Function(f) Not before.Contains(f))
+        End While
+        Assert.NotNull(strPdf)
+        Threading.Thread.Sleep(500)
+        Dim psi As New ProcessStartInfo("pdftotext", "-layout """ & strPdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Using p = Process.Start(psi)
+            Dim strText = p.StandardOutput.ReadToEnd
+            p.WaitForExit()
+            Return strText
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' 미리보기를 여는 action 을 실행하고, 미리보기에서 인쇄 단추를 누른 것처럼 찍은 뒤 닫는다. 찍힌 PDF 의 쪽수를 돌려준다.
+    ''' </summary>
+    Private Shared Function fnPrintFromPreview(ByVal action As Action) As Integer
+        Dim strText = fnPrintedText(Sub() fnRunModal(action,
+            Function(f)
+                If TypeOf f Is PrintPreviewDialog Then
+                    Dim doc = CType(f, PrintPreviewDialog).Document
+                    doc.PrintController = New StandardPrintController
+                    doc.Print()
+                    Return DialogResult.Cancel
+                End If
+                If TypeOf f Is frmLabelPrint Then
+                    f.BeginInvoke(New MethodInvoker(AddressOf fnCtl(Of Button)(f, "btnOK").PerformClick))
+                    Return Nothing
+                End If
+                Return DialogResult.OK
+            End Function))
+        Return strText.Count(Function(c) c = ControlChars.FormFeed)
+    End Function
+
+    Private Shared Function fnList(ByVal intRows As Integer) As ListView
+        Dim lv As New ListView With {.View = View.Details}
+        lv.Columns.Add("번호", 60) : lv.Columns.Add("이름", 120) : lv.Columns.Add("메모", 200)
+        For i As Integer = 1 To intRows
+            lv.Items.Add(i.ToString).SubItems.AddRange({"이름" & i, "메모" & i})
+        Next
+        Return lv
+    End Function
+
+    Private Shared Function fnGrid(ByVal intRows As Integer) As VistaGrid
+        Dim grid As New VistaGrid With {.AllowUserToAddRows = False}
+        grid.fnColumnsAddTextBox("No", "번호", 60)
+        grid.fnColumnsAddTextBox("Name", "이름", 120, DataGridViewContentAlignment.MiddleLeft)
+        grid.fnColumnsAddTextBox("Memo", "메모", 200)
+        Dim dt As New DataTable
+        dt.Columns.Add("No") : dt.Columns.Add("Name") : dt.Columns.Add("Memo")
+        For i As Integer = 1 To intRows : dt.Rows.Add(i, "이름" & i, "메모" & i) : Next
+        grid.DataSource = dt
+        Return grid
+    End Function
+
+    <Fact>
+    Public Sub ListPrint2CountsItsPagesAgainOnTheSecondRun()
+        Dim prn As New DF_LIST_PRINT2("시험", fnList(80), "목록 제목")
+        Dim preview = prn.fnGetPrintDocument()
+        preview.PrintController = New PreviewPrintController
+        preview.Print()
+        Dim intPages = CInt(fnField(prn, "intPageCount"))
+        Assert.True(intPages > 1)
+        Assert.Equal(intPages, fnPrintedText(Sub() prn.fnGetPrintDocument().Print()).Count(Function(c) c = ControlChars.FormFeed))
+        Assert.Equal(intPages, CInt(fnField(prn, "intPageCount")))
+        Dim footers = CType(fnField(prn, "aryFilePrint"), ArrayList).Cast(Of MyCode).Select(Function(m) Convert.ToString(m(1))).Where(Function(t) t.Contains(" / ")).ToList
+        Assert.Contains(intPages & " / " & intPages, footers)
+        Assert.DoesNotContain("1 / 0", footers)
+    End Sub
+
+    <Fact>
+    Public Sub GridPrint2CountsItsPagesAgainOnTheSecondRun()
+        Using frm As New Form
+            Dim grid = fnGrid(80)
+            frm.Controls.Add(grid) : frm.Show() : Application.DoEvents()
+            Dim prn As New DF_DATAGRID_PRINT2("시험", grid, "목록 제목")
+            Dim preview = prn.fnGetPrintDocument()
+            preview.PrintController = New PreviewPrintController
+            preview.Print()
+            Dim intPages = CInt(fnField(prn, "intPageCount"))
+            Assert.True(intPages > 1)
+            Assert.Equal(intPages, fnPrintedText(Sub() prn.fnGetPrintDocument().Print()).Count(Function(c) c = ControlChars.FormFeed))
+            Assert.Equal(intPages, CInt(fnField(prn, "intPageCount")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub JobRequestListPrintsItsRows()
+        Using frm As New frmJobRequestList("TODAYDO", fnSqlConnection(), "AA020crm0001", 1, "1.0.0.0")
+            frm.Show() : Application.DoEvents()
+            Assert.Equal(1, fnPrintFromPreview(Sub() fnClick(fnCtl(Of Control)(frm, "btnPrint"))))
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GridPrintTaxPaperAndLabelsPrint()
+        Using frm As New Form
+            Dim grid = fnGrid(30)
+            frm.Controls.Add(grid) : frm.Show() : Application.DoEvents()
+            Assert.True(fnPrintFromPreview(Sub() Call New DF_DATAGRID_PRINT("목록", "2026-12", CStr(Now), True, "", Nothing, grid, 25).sbPrintDocument()) >= 1)
+        End Using
+        Dim tax As New DF_PRINT_TAXPAPER(False)
+        Assert.False(CBool(fnField(tax, "isTaxPaper")))
+        Assert.Equal(1, fnPrintFromPreview(AddressOf tax.sbPrintDocument))
+        Dim labels As New ArrayList From {New MyCode("1,L,N,9:2,L,N,10:1,R,B,11", "135-090", "서울 강남구 삼성동", "홍길동 귀하"), New MyCode("1,L,N,9:2,L,N,10:1,R,B,11", "612-020", "부산 해운대구 우동", "김영희 귀하")}
+        Dim dm As New DF_DM_Label(labels)
+        Assert.Equal(1, fnPrintFromPreview(AddressOf dm.fnPrintDocument))
+    End Sub
+End Class
