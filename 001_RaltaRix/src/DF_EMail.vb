@@ -29,7 +29,9 @@ Public Class DF_EMAIL
             'SMTP Server의 ID,PWD를 통하여 인증을 하거나, 필요없는 경우도 있음.
             'SMTP Server에 인증이 필요없는 경우 아래는 필요없음
             ' (&) 하기에서 인증이 필요해서 이것을 넣음
-            mClient.UseDefaultCredentials = True
+            ' The given ID and password are the credentials; Mono refuses default (Windows)
+            ' credentials outright.
+            mClient.UseDefaultCredentials = False
             mClient.EnableSsl = True
             ' This must come after UseDefaultCredentials, because setting that property replaces
             ' Credentials. In this order the given ID and password are the ones used.
@@ -46,7 +48,8 @@ Public Class DF_EMAIL
             Dim strEach As String
             If strToAdd.Length > 0 Then
                 For Each strEach In strToAdd.Split(";")
-                    mMail.Bcc.Add(strEach)
+                    ' Empty entries, such as after a trailing ";", are skipped as attachments are.
+                    If strEach.Length > 0 Then mMail.Bcc.Add(strEach)
                 Next
             End If
 
@@ -68,7 +71,7 @@ Public Class DF_EMAIL
 
                         Catch ex As Exception
                             DF.fnMessageBox(DF.MessageType.MsgEtcExclamation, "첨부파일을 확인하세요", "첨부파일")
-                            Return False
+                            Return "첨부파일을 확인하세요"
 
                         End Try
                     End If

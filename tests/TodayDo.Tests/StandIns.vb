@@ -53,8 +53,8 @@ Public Module StandIns
         End SyncLock
     End Function
 
-    Public Function fnStart(ByVal strExe As String, ByVal strArgs As String, ByVal lstLog As List(Of String)) As Process
-        Dim psi As New ProcessStartInfo("mono", """" & strExe & """ " & strArgs) With {
+    Public Function fnStart(ByVal strExe As String, ByVal strArgs As String, ByVal lstLog As List(Of String), Optional ByVal blnNative As Boolean = False) As Process
+        Dim psi As New ProcessStartInfo(If(blnNative, strExe, "mono"), If(blnNative, strArgs, """" & strExe & """ " & strArgs)) With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         Dim p As Process = Process.Start(psi)
         AddHandler p.OutputDataReceived, Sub(s, e)
