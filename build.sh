@@ -42,6 +42,8 @@ case "${1:-build}" in
     export http_proxy=http://127.0.0.1:18080 no_proxy=127.0.0.1,localhost
     # the updater stand-ins sit beside the program, where the code starts them
     cp stubs/AUpdater/bin/Debug/net48/AUpdater.exe stubs/AUpdaterIM/bin/Debug/net48/AUpdaterIM.exe "$OUT"/
+    # the Internet Explorer and WScript.Network stand-ins, found by CreateObject beside the program
+    cp stubs/ComObjects/bin/Debug/net48/ComObjects.dll "$OUT"/
     cd "$OUT"
     if [ -n "${DISPLAY:-}" ]; then exec mono TodayDo.exe; fi
     exec xvfb-run -a -s "-screen 0 1280x1024x24" mono TodayDo.exe

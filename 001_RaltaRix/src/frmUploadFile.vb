@@ -161,7 +161,7 @@ Public Class frmUploadFile
                         objFile(0) = objFile(0).ToString.Replace("\", "/")
 
                         Dim pstrServerFullDir As String = objFile(0)
-                        Dim pstrServerDir As String = objFile(0).Replace(pstrServerFullDir.Split("/")(pstrServerFullDir.Split("/").Length - 1), "")
+                        Dim pstrServerDir As String = pstrServerFullDir.Substring(0, pstrServerFullDir.Length - pstrServerFullDir.Split("/")(pstrServerFullDir.Split("/").Length - 1).Length)
                         objFile(0) = objFile(0).ToString.Split("/")(objFile(0).ToString.Split("/").Length - 1)
 
                         pstrServerDir = pstrServerDir.TrimStart("/")
@@ -248,9 +248,8 @@ Public Class frmUploadFile
 
         Catch ex As Exception
 
-            ' Any exception leaves through here after Disconnect, so the DialogResult lines below
-            ' run only when the loop finished normally.
-            Throw New Exception("fnRunBackMain_UPLoad Error1:접속실패", ex)
+            ' A failed connection ends like a lost one: the dialog closes with Cancel below.
+            blnConnectValid = False
 
         Finally
             Try
