@@ -14,9 +14,10 @@ dotnet build TodayDo.slnx -nologo -v q -clp:ErrorsOnly
 # the printer: CUPS with cups-pdf as the default destination "PDF" (prints land in ~/PDF)
 start_printer() {
   command -v cupsd >/dev/null || return 0
-  pgrep -x cupsd >/dev/null || { cupsd; sleep 1; }
-  lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -E -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd 2>/dev/null
-  lpadmin -d PDF
+  pgrep -x cupsd >/dev/null || cupsd
+  for _ in $(seq 20); do lpstat -r >/dev/null 2>&1 && break; sleep 0.5; done
+  lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -E -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd 2>/dev/null || true
+  lpadmin -d PDF || true
 }
 start_printer
 
