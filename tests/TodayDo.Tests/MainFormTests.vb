@@ -24,4 +24,25 @@ Public Class MainFormTests
             frm.Close()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub EachMenuOpensItsScreen()
+        Using frm As TodayDo.frmMain = CType(fnCreateMainForm(), TodayDo.frmMain)
+            frm.Show()
+            Application.DoEvents()
+            Dim opened As New List(Of String)
+            For Each item In {frm.mnuUpdateMemo, frm.mnuSmsCallBack, frm.mnuMobileAuth, frm.mnuZip, frm.mnuZipRoad, frm.mnuAllControl}
+                fnRunModal(Sub() item.PerformClick(),
+                           Function(f)
+                               opened.Add(f.GetType.Name)
+                               Return DialogResult.Cancel
+                           End Function)
+            Next
+            Assert.Equal({"frmSmsCallBackReg", "frmMobileAuth", "frmZip", "frmZipRoad", "frm0AllControl"}, opened.Where(Function(n) n.StartsWith("frm")).ToArray)
+            frm.mnuJobRequest.PerformClick()
+            Application.DoEvents()
+            Assert.IsType(Of frmJobRequestList)(Assert.Single(frm.MdiChildren))
+            frm.Close()
+        End Using
+    End Sub
 End Class
