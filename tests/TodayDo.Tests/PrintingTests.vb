@@ -72,16 +72,24 @@ Public Class PrintingTests
         Return grid
     End Function
 
-    <Fact>
-    Public Sub ListPrint2CountsItsPagesAgainOnTheSecondRun()
-        Dim prn As New DF_LIST_PRINT2("시험", fnList(80), "목록 제목")
-        Dim preview = prn.fnGetPrintDocument()
+    ''' <summary>
+    ''' 미리보기로 한 번 돌린 뒤 (첫 실행) 프린터로 찍어도 (두 번째 실행) 쪽수가 그대로인지 보고 그 쪽수를 돌려준다.
+    ''' </summary>
+    Private Shared Function fnPagesOnTheSecondRun(ByVal prn As Object, ByVal fnDoc As Func(Of PrintDocument)) As Integer
+        Dim preview = fnDoc()
         preview.PrintController = New PreviewPrintController
         preview.Print()
         Dim intPages = CInt(fnField(prn, "intPageCount"))
         Assert.True(intPages > 1)
-        Assert.Equal(intPages, fnPrintedText(Sub() prn.fnGetPrintDocument().Print()).Count(Function(c) c = ControlChars.FormFeed))
+        Assert.Equal(intPages, fnPrintedText(Sub() fnDoc().Print()).Count(Function(c) c = ControlChars.FormFeed))
         Assert.Equal(intPages, CInt(fnField(prn, "intPageCount")))
+        Return intPages
+    End Function
+
+    <Fact>
+    Public Sub ListPrint2CountsItsPagesAgainOnTheSecondRun()
+        Dim prn As New DF_LIST_PRINT2("시험", fnList(80), "목록 제목")
+        Dim intPages = fnPagesOnTheSecondRun(prn, AddressOf prn.fnGetPrintDocument)
         Dim footers = CType(fnField(prn, "aryFilePrint"), ArrayList).Cast(Of MyCode).Select(Function(m) Convert.ToString(m(1))).Where(Function(t) t.Contains(" / ")).ToList
         Assert.Contains(intPages & " / " & intPages, footers)
         Assert.DoesNotContain("1 / 0", footers)
@@ -93,13 +101,7 @@ Public Class PrintingTests
             Dim grid = fnGrid(80)
             frm.Controls.Add(grid) : frm.Show() : Application.DoEvents()
             Dim prn As New DF_DATAGRID_PRINT2("시험", grid, "목록 제목")
-            Dim preview = prn.fnGetPrintDocument()
-            preview.PrintController = New PreviewPrintController
-            preview.Print()
-            Dim intPages = CInt(fnField(prn, "intPageCount"))
-            Assert.True(intPages > 1)
-            Assert.Equal(intPages, fnPrintedText(Sub() prn.fnGetPrintDocument().Print()).Count(Function(c) c = ControlChars.FormFeed))
-            Assert.Equal(intPages, CInt(fnField(prn, "intPageCount")))
+            fnPagesOnTheSecondRun(prn, AddressOf prn.fnGetPrintDocument)
         End Using
     End Sub
 
