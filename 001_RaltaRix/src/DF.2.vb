@@ -144,7 +144,7 @@ Partial Public Class DF
                                         ModifyDate = file.LastWriteTime
 
                                         '파일의 버전을 체크하여 업데이트항목이 있으면 실행
-                                        If New System.Version(Version) > New System.Version(FileVersion) And (ObjectType.ToLower = "exe" Or ObjectType.ToLower = "dll") Then
+                                        If (ObjectType.ToLower = "exe" Or ObjectType.ToLower = "dll") AndAlso New System.Version(Version) > New System.Version(FileVersion) Then
                                             UpdateProgram = True
                                         Else
                                             '파일의 수정일자를 체크하여 업데이트항목이 있으면 실행
@@ -272,7 +272,7 @@ Partial Public Class DF
                                     ModifyDate = file.LastWriteTime
 
                                     '파일의 버전을 체크하여 업데이트항목이 있으면 실행
-                                    If New System.Version(Version) > New System.Version(FileVersion) And (ObjectType.ToLower = "exe" Or ObjectType.ToLower = "dll") Then
+                                    If (ObjectType.ToLower = "exe" Or ObjectType.ToLower = "dll") AndAlso New System.Version(Version) > New System.Version(FileVersion) Then
                                         UpdateProgram = True
                                     Else
                                         '파일의 수정일자를 체크하여 업데이트항목이 있으면 실행
@@ -387,7 +387,7 @@ Partial Public Class DF
                                         ModifyDate = file.LastWriteTime
 
                                         '파일의 버전을 체크하여 업데이트항목이 있으면 실행
-                                        If (New System.Version(Version) > New System.Version(If(FileVersion, "0.0")) And (FileType = "exe" Or FileType = "dll")) Or (CType(RegDate, Date) > ModifyDate And FileType <> "exe" And FileType <> "dll") Then
+                                        If ((FileType = "exe" Or FileType = "dll") AndAlso New System.Version(Version) > New System.Version(If(FileVersion, "0.0"))) Or (CType(RegDate, Date) > ModifyDate And FileType <> "exe" And FileType <> "dll") Then
                                             UpdateProgram = True
                                             Exit For
                                         End If

@@ -801,7 +801,8 @@ Public Class DF_Combo
         Dim EndDate As Date
         Try
             ' Only the exact text "월선택", the leading entry of fnSetComboMonth, selects a whole-year
-            ' range; every other text must convert to a month number. A month list built with a non-empty strMonthName shows text such
+            ' range; every other text must convert to a month number. A month list built with a
+            ' non-empty strMonthName shows text such
             ' as "3" followed by that suffix, which does not convert, so the Date constructor
             ' throws and the error is wrapped.
             If cboComboMonth.Text = "월선택" Then
