@@ -87,4 +87,20 @@ Public Class WebServicesTests
         Assert.Equal("좌표오류", DF.fnGetAddressBYGps(0, 0))
         Assert.Equal("127.0.0.1", DF.fnGetIPAddressOutside())
     End Sub
+
+    <Fact>
+    Public Sub MandatoryUpdateComparesVersionsAsNumbers()
+        Dim placed = fnPlaceBesideProgram()
+        Try
+            ' 1.00.0.0 은 옆의 TodayDo.exe (1.0.0.0) 와 같은 버전이다
+            Dim blnMust As Boolean = True
+            Assert.Empty(fnAnswerAll(Sub() blnMust = DF.fnInitProgramUpdateMustCheck("TODAYDO_VER", fnSqlConnection()), DialogResult.OK))
+            Assert.False(blnMust)
+            Dim shown = fnAnswerAll(Sub() blnMust = DF.fnInitProgramUpdateMustCheck("TODAYDO_NEW", fnSqlConnection()), DialogResult.OK)
+            Assert.True(blnMust)
+            Assert.StartsWith("필수 없데이트가 남아 있습니다.", shown(0))
+        Finally
+            For Each f In placed : File.Delete(f) : Next
+        End Try
+    End Sub
 End Class
