@@ -35,4 +35,36 @@ Public Class DfFormatTests
         Assert.Equal("Monday", DF.fnFormatDateWeekday(dt, DF.FormatWeek.EngLong))
         Assert.Equal("Mon", DF.fnFormatDateWeekday(dt, DF.FormatWeek.Eng))
     End Sub
+
+    <Fact>
+    Public Sub PhoneBusinessNumberAndNumberTextRules()
+        Assert.Equal("010-1234-5678", DF.fnFormatPhoneNumber("01012345678"))
+        Assert.Equal("02-123-4567", DF.fnFormatPhoneNumber("021234567"))
+        Assert.Equal("010-****-5678", DF.fnFormatPhoneNumber("01012345678", True, True))
+        Assert.Equal("123-45-67890", DF.fnFormatCompanyNO("1234567890"))
+        Assert.True(DF.fnValidJumin("900101-1234568"))
+        Assert.False(DF.fnValidJumin("900101-1234567"))
+        Assert.True(DF.fnValidEmail("hong@example.com"))
+        Assert.False(DF.fnValidEmail("hong@"))
+        Assert.Equal("1,234,567", DF.fnFormatComma("1234567"))
+        Assert.Equal(10, DF.fnConvertNumber2to10("1010"))
+        Assert.Equal("1010", DF.fnConvertNumber10to2("10"))
+        Assert.Equal(255L, DF.fnConvertNumber16to10("FF"))
+        Assert.Equal("FF", DF.fnConvertNumber10to16("255").ToUpper)
+    End Sub
+
+    <Fact>
+    Public Sub StopwatchAndFileInfo()
+        Dim sw As New DF_TESTER
+        Threading.Thread.Sleep(60)
+        sw.fnSetPoint("중간")
+        Assert.True(sw.fnGetTotalMilliseconds >= 50)
+        Assert.Contains("중간", sw.fnGetReportText)
+        Dim strFile = IO.Path.Combine(IO.Path.GetTempPath, "todaydo-info.txt")
+        IO.File.WriteAllText(strFile, "12345")
+        Assert.Equal("todaydo-info.txt", DF_FILE_INFO.fnFileName("C:\temp\todaydo-info.txt"))
+        Assert.Equal("txt", DF_FILE_INFO.fnFileType(strFile))
+        Assert.Equal(5, DF_FILE_INFO.fnFileSize(strFile))
+        Assert.Equal(IO.File.GetLastWriteTime(strFile), DF_FILE_INFO.fnFileLastWriteTime(strFile))
+    End Sub
 End Class
