@@ -27,6 +27,8 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub EachMenuOpensItsScreen()
+        ' 프로그램의 연결 설정을 시험용 SQL 대역으로 돌린다 (저장하지 않음)
+        TodayDo.My.Settings.ConnectionString = fnSqlConnection()
         Using frm As TodayDo.frmMain = CType(fnCreateMainForm(), TodayDo.frmMain)
             frm.Show()
             Application.DoEvents()
@@ -38,7 +40,7 @@ Public Class MainFormTests
                                Return DialogResult.Cancel
                            End Function)
             Next
-            Assert.Equal({"frmSmsCallBackReg", "frmMobileAuth", "frmZip", "frmZipRoad", "frm0AllControl"}, opened.Where(Function(n) n.StartsWith("frm")).ToArray)
+            Assert.Equal({"frmShowUpdateMemo", "frmSmsCallBackReg", "frmMobileAuth", "frmZip", "frmZipRoad", "frm0AllControl"}, opened.ToArray)
             frm.mnuJobRequest.PerformClick()
             Application.DoEvents()
             Assert.IsType(Of frmJobRequestList)(Assert.Single(frm.MdiChildren))
