@@ -11,6 +11,18 @@ Public Class PrintingTests
     ''' print 가 찍은 PDF 의 글자 (pdftotext)
     ''' </summary>
     Public Shared Function fnPrintedText(ByVal print As Action) As String
+        Dim psi As New ProcessStartInfo("pdftotext", "-layout """ & fnPrintedPdf(print) & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Using p = Process.Start(psi)
+            Dim strText = p.StandardOutput.ReadToEnd
+            p.WaitForExit()
+            Return strText
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' print 가 찍은 PDF 파일
+    ''' </summary>
+    Public Shared Function fnPrintedPdf(ByVal print As Action) As String
         Directory.CreateDirectory(strPdfDir)
         Dim before = New HashSet(Of String)(Directory.GetFiles(strPdfDir))
         print()
@@ -22,12 +34,7 @@ Public Class PrintingTests
         End While
         Assert.NotNull(strPdf)
         Threading.Thread.Sleep(500)
-        Dim psi As New ProcessStartInfo("pdftotext", "-layout """ & strPdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        Using p = Process.Start(psi)
-            Dim strText = p.StandardOutput.ReadToEnd
-            p.WaitForExit()
-            Return strText
-        End Using
+        Return strPdf
     End Function
 
     ''' <summary>
@@ -127,5 +134,29 @@ Public Class PrintingTests
         Dim labels As New ArrayList From {New MyCode("1,L,N,9:2,L,N,10:1,R,B,11", "135-090", "서울 강남구 삼성동", "홍길동 귀하"), New MyCode("1,L,N,9:2,L,N,10:1,R,B,11", "612-020", "부산 해운대구 우동", "김영희 귀하")}
         Dim dm As New DF_DM_Label(labels)
         Assert.Equal(1, fnPrintFromPreview(AddressOf dm.fnPrintDocument))
+    End Sub
+
+    <Fact>
+    Public Sub GridPrint2DrawsAMergedCellOnceInsideTheTable()
+        Using frm As New Form
+            Dim grid = fnGrid(3)
+            frm.Controls.Add(grid) : frm.Show() : Application.DoEvents()
+            ' 둘째 줄의 메모 칸은 이름 칸에 합쳐진다
+            grid.Rows(1).Cells("Memo").Value = vbNullChar
+            Dim prn As New DF_DATAGRID_PRINT2("시험", grid, "목록 제목")
+            Dim strPdf = fnPrintedPdf(Sub() prn.fnGetPrintDocument().Print())
+            Dim strPng = Path.Combine(Path.GetTempPath, "todaydo-merge")
+            Process.Start(New ProcessStartInfo("pdftoppm", "-r 72 -f 1 -l 1 -singlefile -png """ & strPdf & """ " & strPng) With {.UseShellExecute = False}).WaitForExit()
+            Using bmp As New Bitmap(strPng & ".png")
+                ' 표는 왼쪽 15mm 에서 267mm 폭으로 그려지므로 286mm 부터 오른쪽 끝까지는 비어 있어야 한다
+                Dim intDark = 0
+                For x As Integer = CInt(286 / 25.4 * 72) To bmp.Width - 1
+                    For y As Integer = 0 To bmp.Height - 1
+                        If bmp.GetPixel(x, y).GetBrightness < 0.5 Then intDark += 1
+                    Next
+                Next
+                Assert.Equal(0, intDark)
+            End Using
+        End Using
     End Sub
 End Class
