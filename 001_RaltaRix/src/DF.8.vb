@@ -2,10 +2,10 @@ Imports System.IO
 
 Partial Public Class DF
 
-    Public Shared Sub fnExcelOutput(ByVal TargetList As ListView, ByVal strExcept As String, _
+    Public Shared Function fnExcelOutput(ByVal TargetList As ListView, ByVal strExcept As String, _
                                     ByVal FileName As String, ByVal OutputTarget As enExcelOutput, _
                                     ByVal ZeroWidthExceptTF As Boolean, _
-                                    Optional ByVal blnDoubleHeaderTF As Boolean = False, Optional ByVal strTitle As String = "", Optional ByVal strTitleSub As String = "")
+                                    Optional ByVal blnDoubleHeaderTF As Boolean = False, Optional ByVal strTitle As String = "", Optional ByVal strTitleSub As String = "") As Boolean
 
         Dim blnReadOK As Boolean = False
         Try
@@ -157,7 +157,8 @@ Partial Public Class DF
                 MsgBox("엑셀 프로그램을 실행할 수 없습니다.", MsgBoxStyle.Exclamation)
             End Try
         End If
-    End Sub
+        Return blnReadOK
+    End Function
 
     Private Shared Function fnReturnExcelRowData(ByVal TarLvItem As ListViewItem, ByVal TargetList As ListView, ByVal strExcept As String, ByVal ZeroWidthExceptTF As Boolean) As Byte()
         Dim FileData As String = ""
@@ -461,8 +462,7 @@ Partial Public Class DF
         Catch
         Finally
         End Try
-        fnExcelOutput(lstvTarget, strFileName)
-        Return True
+        Return fnExcelOutput(lstvTarget, "", strFileName, enExcelOutput.All, False)
     End Function
 
 

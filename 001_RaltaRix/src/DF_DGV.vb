@@ -23,8 +23,8 @@ Public Class DF_DGV
         If pHeaderText.Length = 0 Then pHeaderText = pDataPropertyName
 
         With cDtGgC
-            .Width = pWith
             .MinimumWidth = pMinimumWith
+            .Width = Math.Max(pWith, pMinimumWith)
             .DataPropertyName = pDataPropertyName
             .HeaderText = pHeaderText
             .Name = pDataPropertyName
@@ -67,8 +67,8 @@ Public Class DF_DGV
             Dim dtGgC As New DataGridViewComboBoxColumn
 
             With dtGgC
-                .Width = pWith
                 .MinimumWidth = pMinimumWith
+                .Width = Math.Max(pWith, pMinimumWith)
                 .AutoSizeMode = pAutoSizeMode
 
                 .DataPropertyName = pDataPropertyName
@@ -110,8 +110,8 @@ Public Class DF_DGV
         Dim dtGgC As New DataGridViewCheckBoxColumn
 
         With dtGgC
-            .Width = pWith
             .MinimumWidth = pMinimumWith
+            .Width = Math.Max(pWith, pMinimumWith)
             .AutoSizeMode = pAutoSizeMode
             .DataPropertyName = pDataPropertyName
             .HeaderText = pHeaderText
@@ -150,8 +150,8 @@ Public Class DF_DGV
         Dim dtGgC As New DataGridViewButtonColumn
 
         With dtGgC
-            .Width = pWith
             .MinimumWidth = pMinimumWith
+            .Width = Math.Max(pWith, pMinimumWith)
             .AutoSizeMode = pAutoSizeMode
             .DataPropertyName = pDataPropertyName
             .HeaderText = pHeaderText

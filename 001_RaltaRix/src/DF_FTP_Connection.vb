@@ -57,7 +57,10 @@ Public Class DF_FTP_Connection
             If intCode = 331 Then intCode = fnCommand("PASS " & Password)
             If intCode <> 230 Then Throw New IOException("FTP 로그인 실패")
             fnCommand("TYPE I")
-            fnChangeDir(strWorkDir)
+            ' 물은 폴더가 없으면 WorkDir 은 접속한 뿌리 폴더 ("/") 가 된다.
+            Dim strAskedDir As String = strWorkDir
+            strWorkDir = "/"
+            fnChangeDir(strAskedDir)
         Catch
             Disconnect()
             Throw

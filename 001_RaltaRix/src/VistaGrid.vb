@@ -813,6 +813,7 @@ Public Class VistaGrid
                 If DirectCast(dgr.Cells(intCheckedIndex), DataGridViewCheckBoxCell).Value = True Then
                     If fnCheckedIndex() >= 0 Then dgr.Cells(fnCheckedIndex).Value = False
                     Me.CurrentCell = Nothing
+                    If MyBase.DataSource IsNot Nothing AndAlso BindingContext(MyBase.DataSource, DataMember).Position = dgr.Index Then BindingContext(MyBase.DataSource, DataMember).Position = Math.Max(Rows.GetNextRow(dgr.Index, DataGridViewElementStates.Visible), Rows.GetPreviousRow(dgr.Index, DataGridViewElementStates.Visible))
                     dgr.Visible = False
                 End If
             Next
@@ -866,9 +867,12 @@ Public Class VistaGrid
                     aryKey(1) = Convert.ToString(dgr.Cells(intColumnIndex).Value)
                     If dtColumnData.Rows.Contains(aryKey) Then
                         If dtColumnData.Rows.Find(aryKey).Item("ViewTF") = False Then
-                            ' The current row cannot be made invisible, so the current cell is
-                            ' cleared before hiding.
+                            ' Neither the current row nor, on a bound grid, the row at the
+                            ' currency manager's position can be made invisible, so the current
+                            ' cell is cleared and the position moved to the next (or previous)
+                            ' visible row before hiding.
                             Me.CurrentCell = Nothing
+                            If MyBase.DataSource IsNot Nothing AndAlso BindingContext(MyBase.DataSource, DataMember).Position = dgr.Index Then BindingContext(MyBase.DataSource, DataMember).Position = Math.Max(Rows.GetNextRow(dgr.Index, DataGridViewElementStates.Visible), Rows.GetPreviousRow(dgr.Index, DataGridViewElementStates.Visible))
                             dgr.Visible = False
                         Else
                             dgr.Visible = True
@@ -991,8 +995,8 @@ Public Class VistaGrid
         Dim dgvTbc As DataGridViewTextBoxColumn = New DataGridViewTextBoxColumn
         If pHeaderText.Length = 0 Then pHeaderText = pDataPropertyName
         With dgvTbc
-            .Width = pWith
             .MinimumWidth = pMinimumWith
+            .Width = Math.Max(pWith, pMinimumWith)
             .DataPropertyName = pDataPropertyName
             .HeaderText = pHeaderText
             .Name = pDataPropertyName
@@ -1039,8 +1043,8 @@ Public Class VistaGrid
         If pDataTable Is Nothing Then Exit Sub
         Dim dgvbtn As DataGridViewComboBoxColumn = New DataGridViewComboBoxColumn
         With dgvbtn
-            .Width = pWith
             .MinimumWidth = pMinimumWith
+            .Width = Math.Max(pWith, pMinimumWith)
             .AutoSizeMode = pAutoSizeMode
             .DataPropertyName = pDataPropertyName
             .HeaderText = pHeaderText
@@ -1066,12 +1070,12 @@ Public Class VistaGrid
       , Optional ByVal pReadOnly As Boolean = False _
       , Optional ByVal pMinimumWith As Integer = 20 _
       , Optional ByVal pAutoSizeMode As DataGridViewAutoSizeColumnMode = DataGridViewAutoSizeColumnMode.NotSet _
-      , Optional ByVal pSortMode As DataGridViewColumnSortMode = DataGridViewColumnSortMode.Automatic _
+      , Optional ByVal pSortMode As DataGridViewColumnSortMode = DataGridViewColumnSortMode.NotSortable _
     )
         Dim dgvcbc As DataGridViewCheckBoxColumn = New DataGridViewCheckBoxColumn
         With dgvcbc
-            .Width = pWith
             .MinimumWidth = pMinimumWith
+            .Width = Math.Max(pWith, pMinimumWith)
             .AutoSizeMode = pAutoSizeMode
             .DataPropertyName = pDataPropertyName
             .HeaderText = pHeaderText
@@ -1102,8 +1106,8 @@ Public Class VistaGrid
         )
         Dim dgvbtc As DataGridViewButtonColumn = New DataGridViewButtonColumn
         With dgvbtc
-            .Width = pWith
             .MinimumWidth = pMinimumWith
+            .Width = Math.Max(pWith, pMinimumWith)
             .AutoSizeMode = pAutoSizeMode
             .DataPropertyName = pDataPropertyName
             .HeaderText = pHeaderText

@@ -333,7 +333,7 @@ Public Class frmJobRequestList
 #Region "출력,엑셀버튼이벤트"
     Private Sub btnPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         Try
-            Dim objListPrint As New DF_LIST_PRINT(Me.Text, "", CStr(Now), True, "", Me.lvList, 25)
+            Dim objListPrint As New DF_LIST_PRINT(Me.Text, "", CStr(Now), True, "", Me.lvList, 20)
             Call objListPrint.sbPrintDocument()
 
         Catch ex As Exception

@@ -47,17 +47,18 @@ Public Class frmLabelPrint
     End Sub
 
     ''' <summary>
-    ''' Millimetre values are used directly as pixels on a 210x297 panel. Example: X 20, width 32,
-    ''' gap 3 gives Int((210-20)/35) = 5 across. Y 17, height 8, gap 3 gives Int((297-17-10)/11) =
-    ''' 24 down, for 120 in all.
+    ''' Counts are taken against the 210x297 mm A4 sheet, whatever size the preview panel is scaled
+    ''' to. Example: X 20, width 32, gap 3 gives Int((210-20)/35) = 5 across. Y 17, height 8, gap 3
+    ''' gives Int((297-17-10)/11) = 24 down, for 120 in all. A failed count leaves the total at 0.
     ''' </summary>
     Private Function fnCalculateCount() As Boolean
         If blnFormLoadComplete = False Then Return False
+        txtCountAll.fnSetMoneyValue = 0
         '가로 세로값에서 하나라도 0이면 리턴
         If txtSizeWidth.fnMoneyValue = 0 Or txtSizeHeight.fnMoneyValue = 0 Then Return False
 
         '가로수량 계산
-        txtCountWidth.fnSetMoneyValue = Int((pnPreview.Size.Width - txtLocationX.fnMoneyValue) / (txtSizeWidth.fnMoneyValue + txtGapWidth.fnMoneyValue))
+        txtCountWidth.fnSetMoneyValue = Int((210 - txtLocationX.fnMoneyValue) / (txtSizeWidth.fnMoneyValue + txtGapWidth.fnMoneyValue))
         ' A zero or negative count returns False so the preview is left unchanged and no grid is
         ' drawn.
         If txtCountWidth.fnMoneyValue <= 0 Then
@@ -65,7 +66,7 @@ Public Class frmLabelPrint
             Return False
         End If
         '세로수량계산
-        txtCountHeight.fnSetMoneyValue = Int((pnPreview.Size.Height - txtLocationY.fnMoneyValue - 10) / (txtSizeHeight.fnMoneyValue + txtGapHeight.fnMoneyValue))
+        txtCountHeight.fnSetMoneyValue = Int((297 - txtLocationY.fnMoneyValue - 10) / (txtSizeHeight.fnMoneyValue + txtGapHeight.fnMoneyValue))
         If txtCountHeight.fnMoneyValue <= 0 Then
             txtCountHeight.fnSetMoneyValue = 0
             Return False
@@ -108,9 +109,9 @@ Public Class frmLabelPrint
         ' The saved index must be within the four entries added above.
         blnFormLoadComplete = True
         cboLabel.SelectedIndex = My.Settings.SET_LabelPrint_Index
-        ' Saved custom values are applied after the selection, so they overwrite the preset's
-        ' fields whenever six values are stored.
-        If My.Settings.SET_LablePrint_String.Split(",").Length > 5 Then
+        ' Saved custom values are applied after the selection, and only when 사용자정의 is the one
+        ' chosen, as btnOK stores them only for it.
+        If cboLabel.Text = "사용자정의" AndAlso My.Settings.SET_LablePrint_String.Split(",").Length > 5 Then
             Dim strTarget As String = My.Settings.SET_LablePrint_String
             txtLocationX.fnSetMoneyValue = strTarget.Split(",")(0)
             txtLocationY.fnSetMoneyValue = strTarget.Split(",")(1)

@@ -179,14 +179,16 @@ Public Class frmUploadFile
 
                         Dim strTmp = (pstrDir & "/" & pstrServerDir).TrimStart("/")
                         ' If the working folder did not reach base plus subfolder, the folder is
-                        ' taken as missing. Each segment is then created and entered in turn.
+                        ' taken as missing. Each segment of both, the base folder too, is then
+                        ' created and entered in turn from the server's root.
                         If strTmp <> ftp.WorkDir.TrimStart("/") Then
 
                             '없는 디렉토리명 생성변경해야.
-                            For i As Integer = 0 To pstrServerDir.Split("/").Length - 1
+                            ftp.WorkDir = "/"
+                            For i As Integer = 0 To strTmp.Split("/").Length - 1
 
-                                ftp.MakeDir(pstrServerDir.Split("/")(i))
-                                ftp.ChangeWorkDir(pstrServerDir.Split("/")(i))
+                                ftp.MakeDir(strTmp.Split("/")(i))
+                                ftp.ChangeWorkDir(strTmp.Split("/")(i))
 
 
                             Next

@@ -157,7 +157,7 @@ Public Class frmVistaGridFilter
         If blnFormLoadedTF = False Then
             Exit Sub
         End If
-        If e.Index = 0 Then
+        If e.Index = 0 AndAlso MyCode.fnCtype(lvList.Items(0).Tag)(0) = "A" Then
             '첫번째는 전체체크
             lvList.BeginUpdate()
             Dim i As Integer

@@ -155,9 +155,10 @@ Public Class frmVistaListFilter
     Private Sub lvList_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lvList.ItemCheck
 
         If blnFormLoadedTF = False Then Exit Sub
-        ' ItemCheck fires before the box changes, so CurrentValue is the old state. Unticking row
-        ' 0 clears every value and ticking it sets them all.
-        If e.Index = 0 Then
+        ' ItemCheck fires before the box changes, so CurrentValue is the old state. Unticking the
+        ' "(모두선택)" row (code "A", not listed after a keyword search) clears every value and
+        ' ticking it sets them all.
+        If e.Index = 0 AndAlso MyCode.fnCtype(lvList.Items(0).Tag)(0) = "A" Then
 
             lvList.BeginUpdate()
             ' This starts at 1 to skip the select-all row.

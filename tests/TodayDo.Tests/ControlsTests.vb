@@ -131,6 +131,67 @@ Public Class ControlsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AllControlsGridInitHidesTheWidthZeroColumn()
+        Using frm As New frm0AllControl
+            frm.Show() : Application.DoEvents()
+            fnClick(fnCtl(Of Control)(frm, "btnInitGrid"))
+            Dim grid = fnCtl(Of VistaGrid)(frm, "dgvList")
+            Assert.Equal(100, grid.Columns("ItemText").Width)
+            Assert.True(grid.Columns("QstText").Visible)
+            Assert.False(grid.Columns("QstIdx").Visible)
+            frm.Close()
+        End Using
+    End Sub
+
+    Private Shared Function fnBoundGrid(ByVal blnFilter As Boolean, ByVal ParamArray names As String()) As VistaGrid
+        Dim grid As New VistaGrid With {.Dock = DockStyle.Fill, .AllowUserToAddRows = False, .fnUseFilterTF = blnFilter}
+        grid.fnColumnsAddCheckBox("SelectTF", "선택")
+        grid.fnColumnsAddTextBox("Name", "이름", 80)
+        Dim dt As New DataTable
+        dt.Columns.Add("SelectTF", GetType(Boolean)) : dt.Columns.Add("Name")
+        For Each strName In names : dt.Rows.Add(False, strName) : Next
+        fnHost(grid)
+        grid.DataSource = dt
+        Return grid
+    End Function
+
+    Private Shared Function fnVisibleNames(ByVal grid As VistaGrid) As String()
+        Return grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Visible).Select(Function(r) CStr(r.Cells("Name").Value)).ToArray
+    End Function
+
+    <Fact>
+    Public Sub FilterAndHideHideTheBoundGridsCurrentRow()
+        Dim grid = fnBoundGrid(True, "가", "나", "다")
+        Using frm = grid.FindForm
+            ' 필터에서 첫 줄 (바인딩의 현재 줄) 의 값을 끈다
+            Dim filter As New frmVistaGridFilter(grid, 1, CType(fnField(grid, "dtColumnData"), DataTable))
+            filter.Show() : Application.DoEvents()
+            fnCtl(Of ListView)(filter, "lvList").Items.Cast(Of ListViewItem).First(Function(i) i.Text = "가").Checked = False
+            fnCtl(Of Button)(filter, "btnOK").PerformClick()
+            Assert.Equal({"나", "다"}, fnVisibleNames(grid))
+            Assert.True(grid.fnUseFilterTF)
+            ' 숨기기: 체크한 줄이 바인딩의 현재 줄이어도 숨는다
+            Dim intPosition = grid.BindingContext(grid.DataSource).Position
+            grid.Rows(intPosition).Cells(0).Value = True
+            fnAnswerAll(Sub() fnCall(grid, "OnClickHide", Nothing, EventArgs.Empty), DialogResult.Yes)
+            Assert.Equal(1, fnVisibleNames(grid).Length)
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CheckColumnHeaderChecksEveryRowWithoutSorting()
+        Dim grid = fnBoundGrid(False, "다", "가", "나")
+        Using frm = grid.FindForm
+            fnCall(grid, "OnColumnHeaderMouseClick", New DataGridViewCellMouseEventArgs(0, -1, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
+            Application.DoEvents()
+            Assert.Equal({"다", "가", "나"}, fnVisibleNames(grid))
+            Assert.Equal(3, grid.fnCheckedCount)
+            frm.Close()
+        End Using
+    End Sub
+
     Private Shared Function fnList(ByVal ParamArray values As String()) As VistaList
         Dim lv As New VistaList With {.Dock = DockStyle.Fill, .View = View.Details, .CheckBoxes = True}
         lv.Columns.Add("값", 100)
@@ -156,7 +217,7 @@ Public Class ControlsTests
         Dim dt As New DataTable
         dt.Columns.Add("ColumnIndex", GetType(Integer)) : dt.Columns.Add("FiledText") : dt.Columns.Add("ViewTF", GetType(Boolean)) : dt.Columns.Add("Count", GetType(Integer))
         dt.PrimaryKey = {dt.Columns(0), dt.Columns(1)}
-        dt.Rows.Add(0, "가나", False, 1) : dt.Rows.Add(0, "나다", True, 2) : dt.Rows.Add(0, "라마", True, 1)
+        dt.Rows.Add(0, "가나", False, 1) : dt.Rows.Add(0, "나다", True, 2) : dt.Rows.Add(0, "다라", True, 1) : dt.Rows.Add(0, "라마", True, 1)
         For Each frm As Form In {CType(New frmVistaListFilter(fnList("가나"), 0, dt), Form), New frmVistaGridFilter(New VistaGrid, 0, dt)}
             frm.Show()
             Application.DoEvents()
@@ -164,7 +225,10 @@ Public Class ControlsTests
             Assert.Equal("(모두선택)", lv.Items(0).Text)
             Assert.False(lv.Items(0).Checked)
             fnCall(frm, "fnUpdateList", "다")
-            Assert.Equal({"나다:True"}, lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & ":" & i.Checked).ToArray)
+            Assert.Equal({"나다:True", "다라:True"}, lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & ":" & i.Checked).ToArray)
+            ' 검색 결과에는 (모두선택) 이 없으므로 첫 값을 꺼도 그 값만 꺼진다
+            lv.Items(0).Checked = False
+            Assert.Equal({"나다:False", "다라:True"}, lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & ":" & i.Checked).ToArray)
             frm.Close()
         Next
     End Sub

@@ -120,6 +120,10 @@ Public Class DfHelperTests
             Dim strCsv = Text.Encoding.GetEncoding(949).GetString(File.ReadAllBytes(strFile))
             Assert.Contains("홍길동", strCsv)
             Assert.Contains("010-1234-5678", strCsv)
+            ' 저장 대화상자를 취소하면 내보내지 않았다고 알린다
+            Dim blnResult As Boolean = True
+            fnAnswerAll(Sub() blnResult = DF.fnExcelOutput(grid, "고객 목록"), DialogResult.Cancel)
+            Assert.False(blnResult)
             frm.Close()
         End Using
     End Sub

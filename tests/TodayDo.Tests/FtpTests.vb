@@ -18,8 +18,8 @@ Public Class FtpTests
     ''' <summary>
     ''' 호출하는 쪽처럼 목록을 넘겨 대화상자를 띄우고, 닫힐 때까지 기다린다.
     ''' </summary>
-    Private Shared Function fnRun(ByVal list As ArrayList, ByVal strJob As String, Optional ByVal strPassword As String = "ftppass", Optional ByVal intPort As Integer = 2121) As frmUploadFile
-        Dim frm As New frmUploadFile(list, "127.0.0.1", "ftpuser", strPassword, intPort, "base", strJob)
+    Private Shared Function fnRun(ByVal list As ArrayList, ByVal strJob As String, Optional ByVal strPassword As String = "ftppass", Optional ByVal intPort As Integer = 2121, Optional ByVal strBase As String = "base") As frmUploadFile
+        Dim frm As New frmUploadFile(list, "127.0.0.1", "ftpuser", strPassword, intPort, strBase, strJob)
         Dim dtEnd = Now.AddSeconds(20)
         fnRunModal(Sub() frm.ShowDialog(), Function(f) If(Now > dtEnd, DialogResult.Abort, CType(Nothing, DialogResult?)))
         Return frm
@@ -59,6 +59,22 @@ Public Class FtpTests
         End Using
         Assert.False(File.Exists(Path.Combine(strRoot, "server", "base", "a.txt")))
         Assert.False(File.Exists(Path.Combine(strRoot, "server", "base", "files", "files")))
+    End Sub
+
+    <Fact>
+    Public Sub FilesGoIntoABaseFolderThatDoesNotExistYet()
+        fnStartServer()
+        Dim strLocal = Path.Combine(strRoot, "local-new")
+        Directory.CreateDirectory(strLocal)
+        File.WriteAllText(Path.Combine(strLocal, "b.txt"), "새 폴더")
+        Dim list As New ArrayList From {New MyCode(Path.Combine(strLocal, "b.txt"), "b.txt", False),
+                                        New MyCode(Path.Combine(strLocal, "b.txt"), "sub\b.txt", False)}
+        Using frm = fnRun(list, "A", strBase:="newbase")
+            Assert.Equal(DialogResult.OK, frm.DialogResult)
+        End Using
+        Assert.Equal("새 폴더", File.ReadAllText(Path.Combine(strRoot, "server", "newbase", "b.txt")))
+        Assert.Equal("새 폴더", File.ReadAllText(Path.Combine(strRoot, "server", "newbase", "sub", "b.txt")))
+        Assert.False(File.Exists(Path.Combine(strRoot, "server", "b.txt")))
     End Sub
 
     <Fact>

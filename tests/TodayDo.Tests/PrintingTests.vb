@@ -113,12 +113,53 @@ Public Class PrintingTests
     End Sub
 
     <Fact>
-    Public Sub JobRequestListPrintsItsRows()
+    Public Sub JobRequestListPrintsTwentyRowsAPage()
         Using frm As New frmJobRequestList("TODAYDO", fnSqlConnection(), "AA020crm0001", 1, "1.0.0.0")
             frm.Show() : Application.DoEvents()
+            Dim lv = fnCtl(Of ListView)(frm, "lvList")
+            Assert.InRange(lv.Items.Count, 1, 20)
             Assert.Equal(1, fnPrintFromPreview(Sub() fnClick(fnCtl(Of Control)(frm, "btnPrint"))))
+            ' 가로 A4 한 장에는 20줄이 들어가므로 25줄은 두 장이 된다
+            While lv.Items.Count < 25 : lv.Items.Add(CType(lv.Items(0).Clone, ListViewItem)) : End While
+            Assert.Equal(2, fnPrintFromPreview(Sub() fnClick(fnCtl(Of Control)(frm, "btnPrint"))))
             frm.Close()
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub LabelSheetDialogRefusesCountsOffTheSheetAndKeepsThePresetChosen()
+        Dim settings = GetType(DF).Assembly.GetType("RaltaRix.My.MySettings").GetProperty("Default").GetValue(Nothing, Nothing)
+        CallByName(settings, "SET_LablePrint_String", CallType.Let, "7,7,40,20,2,2")
+        CallByName(settings, "SET_LabelPrint_Index", CallType.Let, 0)
+        Try
+            Using frm As New frmLabelPrint
+                frm.Show() : Application.DoEvents()
+                Dim txtWidth = fnCtl(Of VistaBox)(frm, "txtSizeWidth")
+                Dim txtX = fnCtl(Of VistaBox)(frm, "txtLocationX")
+                Assert.Equal(40, txtWidth.fnMoneyValue)
+                Dim cbo = fnCtl(Of ComboBox)(frm, "cboLabel")
+                ' 아이라벨 427 은 A4 (210 x 297) 에 2 x 6 장
+                cbo.SelectedIndex = 2
+                Assert.Equal(12, fnCtl(Of VistaBox)(frm, "txtCountAll").fnMoneyValue)
+                ' 크기가 비었거나 시작 X 가 용지 밖이면 확인을 받지 않는다
+                For Each change As Action In {Sub() txtWidth.Text = "", Sub() txtX.Text = "300"}
+                    cbo.SelectedIndex = 1 : cbo.SelectedIndex = 2
+                    change()
+                    Assert.Equal({"수치를 확인하세요."}, fnAnswerAll(Sub() fnCtl(Of Button)(frm, "btnOK").PerformClick(), DialogResult.OK).ToArray)
+                    Assert.Equal(DialogResult.None, frm.DialogResult)
+                Next
+                cbo.SelectedIndex = 3
+                fnCtl(Of Button)(frm, "btnOK").PerformClick()
+                Assert.Equal(DialogResult.OK, frm.DialogResult)
+            End Using
+            Using frm As New frmLabelPrint
+                frm.Show() : Application.DoEvents()
+                Assert.Equal("아이라벨 429", fnCtl(Of ComboBox)(frm, "cboLabel").Text)
+                Assert.Equal(99.8, fnCtl(Of VistaBox)(frm, "txtSizeWidth").fnMoneyValue)
+            End Using
+        Finally
+            CallByName(settings, "Reset", CallType.Method)
+        End Try
     End Sub
 
     <Fact>
