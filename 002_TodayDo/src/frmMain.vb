@@ -58,7 +58,10 @@ Public Class frmMain
                     frmOpen.ShowDialog(Me)
                 End Using
             ElseIf sender Is mnuUpdateCheck Then
-                fnMessageBox(DF.MessageType.MsgEtcInformation, "업데이트 확인 결과 : " & DF.fnInitProgramUpdate(VAR_PROGRAM_CODE, "TodayDo", True))
+                Dim strResult As String = DF.fnInitProgramUpdate(VAR_PROGRAM_CODE, "TodayDo", True)
+                fnMessageBox(DF.MessageType.MsgEtcInformation, "업데이트 확인 결과 : " & strResult)
+                ' "1" 은 업데이터를 띄웠다는 뜻: 업데이터가 프로그램을 바꿀 수 있게 주 창을 닫아 끝낸다
+                If strResult = "1" Then Me.Close()
             End If
         Catch ex As Exception
             fnErrorReport(Me.Text, ex)

@@ -25,7 +25,8 @@ context.load_cert_chain(cert, key)
 
 def authenticator(server, session, envelope, mechanism, auth_data):
     ok = isinstance(auth_data, LoginPassword) and auth_data.login.decode() == user and auth_data.password.decode() == password
-    return AuthResult(success=ok)
+    # handled=False: aiosmtpd answers a refused login with 535 itself
+    return AuthResult(success=ok, handled=False)
 
 
 class Maildir:

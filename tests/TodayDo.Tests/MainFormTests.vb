@@ -47,4 +47,28 @@ Public Class MainFormTests
             frm.Close()
         End Using
     End Sub
+    <Fact>
+    Public Sub UpdateCheckWithANewerVersionStartsTheUpdaterAndClosesTheMainWindow()
+        fnWebServer()
+        Dim placed = WebServicesTests.fnPlaceBesideProgram()
+        ' 웹 대역이 더 새 TodayDo.exe 를 알려 주는 목록
+        Dim fiCode = GetType(TodayDo.frmMain).Assembly.GetType("TodayDo.FUNC_REPORT").GetField("VAR_PROGRAM_CODE")
+        fiCode.SetValue(Nothing, "TODAYDO_NEW")
+        Try
+            Dim frm As TodayDo.frmMain = CType(fnCreateMainForm(), TodayDo.frmMain)
+            frm.Show()
+            Application.DoEvents()
+            Dim shown = fnAnswerAll(Sub() frm.mnuUpdateCheck.PerformClick(), DialogResult.OK)
+            Assert.Equal({"업데이트 확인 결과 : 1"}, shown.ToArray)
+            Assert.True(frm.IsDisposed)
+            Dim dtEnd = Now.AddSeconds(10)
+            While Not IO.File.Exists(placed(2)) AndAlso Now < dtEnd
+                Threading.Thread.Sleep(100)
+            End While
+            Assert.StartsWith("TODAYDO_NEW TodayDo.exe", IO.File.ReadAllText(placed(2)))
+        Finally
+            fiCode.SetValue(Nothing, "TODAYDO")
+            For Each f In placed : IO.File.Delete(f) : Next
+        End Try
+    End Sub
 End Class

@@ -7,7 +7,7 @@ Public Class WebServicesTests
     ''' <summary>
     ''' 프로그램 옆 (Application.StartupPath) 에 TodayDo.exe 와 업데이터 대역을 둔다.
     ''' </summary>
-    Private Shared Function fnPlaceBesideProgram() As List(Of String)
+    Public Shared Function fnPlaceBesideProgram() As List(Of String)
         Dim placed As New List(Of String)
         For Each src In {Path.Combine(strRepoRoot, "002_TodayDo", "src", "bin", "Debug", "net48", "TodayDo.exe"),
                          Path.Combine(strRepoRoot, "stubs", "AUpdater", "bin", "Debug", "net48", "AUpdater.exe")}

@@ -63,6 +63,11 @@ Public Class WindowsProgramsTests
             Assert.Contains(Convert.ToBase64String(Text.Encoding.UTF8.GetBytes("첨부 내용")), strMail)
             ' 잘못된 주소는 코드의 안내문
             Assert.Equal("Email주소를 확인하세요", DF_EMAIL.fnSendMail("localhost", 2526, "mailer", "secret", "hong@localhost", "sender@example.com", "제목", "본문"))
+            ' 틀린 비밀번호는 서버가 바로 거절하고, 그 말을 돌려준다
+            Dim sw = Stopwatch.StartNew
+            Dim strRefused = DF_EMAIL.fnSendMail("localhost", 2526, "mailer", "wrong", "hong@example.com", "sender@example.com", "제목", "본문")
+            Assert.StartsWith("535", strRefused)
+            Assert.InRange(sw.Elapsed.TotalSeconds, 0, 10)
         Finally
             ServicePointManager.ServerCertificateValidationCallback = Nothing
             p.Kill()
