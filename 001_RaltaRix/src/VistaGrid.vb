@@ -803,6 +803,16 @@ Public Class VistaGrid
         fnSelectAll(True, True)
     End Sub
     ''' <summary>
+    ''' Neither the current row nor, on a bound grid, the row at the currency manager's position can
+    ''' be made invisible, so the current cell is cleared and the position moved to the next (or
+    ''' previous) visible row before hiding.
+    ''' </summary>
+    Private Sub fnHideRow(ByVal dgr As DataGridViewRow)
+        Me.CurrentCell = Nothing
+        If MyBase.DataSource IsNot Nothing AndAlso BindingContext(MyBase.DataSource, DataMember).Position = dgr.Index Then BindingContext(MyBase.DataSource, DataMember).Position = Math.Max(Rows.GetNextRow(dgr.Index, DataGridViewElementStates.Visible), Rows.GetPreviousRow(dgr.Index, DataGridViewElementStates.Visible))
+        dgr.Visible = False
+    End Sub
+    ''' <summary>
     ''' Declining the prompt exits before evCheckedItemHide is raised. Rows are unchecked before
     ''' being hidden so the checked count drops with them.
     ''' </summary>
@@ -812,9 +822,7 @@ Public Class VistaGrid
             For Each dgr As DataGridViewRow In Rows
                 If DirectCast(dgr.Cells(intCheckedIndex), DataGridViewCheckBoxCell).Value = True Then
                     If fnCheckedIndex() >= 0 Then dgr.Cells(fnCheckedIndex).Value = False
-                    Me.CurrentCell = Nothing
-                    If MyBase.DataSource IsNot Nothing AndAlso BindingContext(MyBase.DataSource, DataMember).Position = dgr.Index Then BindingContext(MyBase.DataSource, DataMember).Position = Math.Max(Rows.GetNextRow(dgr.Index, DataGridViewElementStates.Visible), Rows.GetPreviousRow(dgr.Index, DataGridViewElementStates.Visible))
-                    dgr.Visible = False
+                    fnHideRow(dgr)
                 End If
             Next
             If blnFilterUseTF Then fnSetFilterData()
@@ -867,13 +875,7 @@ Public Class VistaGrid
                     aryKey(1) = Convert.ToString(dgr.Cells(intColumnIndex).Value)
                     If dtColumnData.Rows.Contains(aryKey) Then
                         If dtColumnData.Rows.Find(aryKey).Item("ViewTF") = False Then
-                            ' Neither the current row nor, on a bound grid, the row at the
-                            ' currency manager's position can be made invisible, so the current
-                            ' cell is cleared and the position moved to the next (or previous)
-                            ' visible row before hiding.
-                            Me.CurrentCell = Nothing
-                            If MyBase.DataSource IsNot Nothing AndAlso BindingContext(MyBase.DataSource, DataMember).Position = dgr.Index Then BindingContext(MyBase.DataSource, DataMember).Position = Math.Max(Rows.GetNextRow(dgr.Index, DataGridViewElementStates.Visible), Rows.GetPreviousRow(dgr.Index, DataGridViewElementStates.Visible))
-                            dgr.Visible = False
+                            fnHideRow(dgr)
                         Else
                             dgr.Visible = True
                         End If
