@@ -583,6 +583,15 @@ Public Class VistaGrid
         If blnHearderCombineTF Then
             Me.Timer1.Start()
         End If
+        If blnListSizeSaveTF = True Then
+            fnInitListViewColumnSize()
+        End If
+    End Sub
+    Protected Overrides Sub OnColumnWidthChanged(ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs)
+        MyBase.OnColumnWidthChanged(e)
+        If blnListSizeSaveTF = True Then
+            fnSaveListViewColumnSize()
+        End If
     End Sub
 
     Protected Overrides Sub OnRowPostPaint(ByVal e As System.Windows.Forms.DataGridViewRowPostPaintEventArgs)
@@ -735,6 +744,7 @@ Public Class VistaGrid
             ' Settings rows are matched by the parent form's name and this grid's name.
             strFilter = "FormName='" & Me.FindForm.Name & "' AND ListName='" & Me.Name & "'"
             ListViewRows = Me.dsFormSize.Tables("ListViewSize").Select(strFilter)
+            ReDim Me.ColumnWidth(ListViewRows.Length)
             For rowLoop = 0 To ListViewRows.Length - 1
                 itemRow = ListViewRows(rowLoop)
                 Me.ColumnWidth(iLineCount) = CInt(itemRow.Item("Width"))
@@ -751,7 +761,7 @@ Public Class VistaGrid
                     Next
                 Else
                     iLineCount = 0
-                    For Each cHead As ColumnHeader In Me.Columns
+                    For Each cHead As DataGridViewColumn In Me.Columns
                         cHead.Width = Me.ColumnWidth(iLineCount)
                         iLineCount = iLineCount + 1
                     Next
@@ -763,7 +773,7 @@ Public Class VistaGrid
     End Sub
     ''' <summary>
     ''' Saves only when the file already exists. This grid's rows are replaced by one width per
-    ''' column, and the whole dataset is written back.
+    ''' column, and the whole file is written back.
     ''' </summary>
     Private Sub fnSaveListViewColumnSize()
         If Not File.Exists(Me.XmlFileName) Then Exit Sub
@@ -771,6 +781,10 @@ Public Class VistaGrid
         Dim ListViewRows As DataRow()
         Dim itemRow As DataRow
         Try
+            ' Starts from the file as it is now, so widths saved since by other lists are kept. Before
+            ' fnInitListViewColumnSize has read the file there is no table and nothing is saved.
+            Me.dsFormSize.Tables("ListViewSize").Clear()
+            Me.dsFormSize.ReadXml(Me.XmlFileName)
             strFilter = ""
             strFilter = "FormName='" & Me.FindForm.Name & "' AND ListName='" & Me.Name & "'"
             ListViewRows = Me.dsFormSize.Tables("ListViewSize").Select(strFilter)

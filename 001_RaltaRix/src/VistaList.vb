@@ -602,9 +602,11 @@ Public Class VistaList
     Private Sub fnSaveListViewColumnSize()
         Dim dr As DataRow
         Try
-            ' Widths are saved only into an existing file. The ListViewSize table comes from the
-            ' ReadXml in fnInitListViewColumnSize.
+            ' Widths are saved only into an existing file, once fnInitListViewColumnSize has read
+            ' it. The file is read again first, so widths saved since by other lists are kept.
             If System.IO.File.Exists(XmlFileName) = True Then
+                dsFormSize.Tables("ListViewSize").Clear()
+                dsFormSize.ReadXml(XmlFileName)
                 Dim strSelect As String = ""
                 strSelect = "FormName='" & Me.FindForm.Name & "' AND ListName='" & Me.Name & "'"
                 Dim rows As DataRow() = dsFormSize.Tables("ListViewSize").Select(strSelect)
