@@ -761,10 +761,14 @@ Public Class VistaGrid
                     Next
                 Else
                     iLineCount = 0
+                    ' Saving is off while the saved widths are applied, so OnColumnWidthChanged does
+                    ' not read and write the file again once per column.
+                    blnListSizeSaveTF = False
                     For Each cHead As DataGridViewColumn In Me.Columns
                         cHead.Width = Me.ColumnWidth(iLineCount)
                         iLineCount = iLineCount + 1
                     Next
+                    blnListSizeSaveTF = True
 
                 End If
             End If
