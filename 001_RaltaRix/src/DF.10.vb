@@ -40,15 +40,6 @@ Partial Public Class DF
         End If
 
         sfdNew.Filter = "Excel file (*.xls)|*.xls|All files (*.*)|*.*"
-        ' The check and delete use the name as passed in, before the save dialog can replace it.
-        If File.Exists(strFileName) Then
-            If blnExitsDelTF = True Then
-                File.Delete(strFileName)
-            Else
-                Return False
-            End If
-        End If
-
         ' HDR=YES makes the first sheet row the column names; IMEX=0 opens the workbook for
         ' writing.
         Dim strProviderConStr As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=""{0}"";Extended Properties='Excel 8.0; HDR={1}; IMEX={2}';Mode=ReadWrite|Share Deny None;Persist Security Info=False"
@@ -63,6 +54,15 @@ Partial Public Class DF
                 Return False
             Else
                 strFileName = sfdNew.FileName
+            End If
+        End If
+
+        ' The check and delete use the final path, after the save dialog may have replaced it.
+        If File.Exists(strFileName) Then
+            If blnExitsDelTF = True Then
+                File.Delete(strFileName)
+            Else
+                Return False
             End If
         End If
 
@@ -204,13 +204,6 @@ Partial Public Class DF
         End If
 
         sfdNew.Filter = "Excel file (*.xls)|*.xls|All files (*.*)|*.*"
-        If File.Exists(strFileName) Then
-            If blnExitsDelTF = True Then
-                File.Delete(strFileName)
-            Else
-                Return False
-            End If
-        End If
 
         Dim strProviderConStr As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=""{0}"";Extended Properties='Excel 8.0; HDR={1}; IMEX={2}';Mode=ReadWrite|Share Deny None;Persist Security Info=False"
         Dim strProviderConStr2 As String = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=""{0}"";Extended Properties='Excel 12.0; HDR={1}; IMEX={2}';Mode=ReadWrite|Share Deny None;Persist Security Info=False"
@@ -222,6 +215,14 @@ Partial Public Class DF
             Return False
         Else
             strFileName = sfdNew.FileName
+        End If
+
+        If File.Exists(strFileName) Then
+            If blnExitsDelTF = True Then
+                File.Delete(strFileName)
+            Else
+                Return False
+            End If
         End If
 
         Try
@@ -260,8 +261,8 @@ Partial Public Class DF
 
             Try
 
-                ' The sheet name goes in without brackets, unlike the INSERT below.
-                cmdToSql = New OleDb.OleDbCommand("CREATE TABLE " + strOriFile + "(" & strSheet.ToString & ")", cwConnectionExcel)
+                ' The sheet name goes in brackets, as in the INSERT below.
+                cmdToSql = New OleDb.OleDbCommand("CREATE TABLE [" + strOriFile + "](" & strSheet.ToString & ")", cwConnectionExcel)
                 '建立字段
                 cmdToSql.ExecuteNonQuery()
 
