@@ -165,6 +165,7 @@ Partial Public Class DF
             ' Builds the parameter text so the thrown message shows the procedure name with the
             ' values it was called with.
             Try
+                strParmeter = ""
                 For Each para In pa
 
                     Select Case para.SqlDbType
@@ -254,6 +255,7 @@ Partial Public Class DF
         Catch ex As Exception
 
             Try
+                strParmeter = ""
                 For Each para In aryPara
 
                     Select Case para.SqlDbType
@@ -339,6 +341,7 @@ Partial Public Class DF
         Catch ex As Exception
 
             Try
+                strParmeter = ""
                 For Each para In pa
 
                     Select Case para.SqlDbType
@@ -423,6 +426,7 @@ Partial Public Class DF
         Catch ex As Exception
 
             Try
+                strParmeter = ""
                 For Each para In aryPara
 
                     Select Case para.SqlDbType
