@@ -104,7 +104,7 @@ Partial Public Class DF
 
             End Try
             ''-------- Debug Check_E --------------------------------------'
-            Throw New Exception("fnGetExecProcScalar Error2-Result:" & Temp.ToString & vbCrLf & strProc & " " & strException & vbCrLf & ex.Message, ex)
+            Throw New Exception("fnGetExecProcScalar Error2-Result:" & Convert.ToString(Temp) & vbCrLf & strProc & " " & strException & vbCrLf & ex.Message, ex)
 
         Finally
             objConn2.Close()
@@ -225,7 +225,7 @@ Partial Public Class DF
 
             End Try
             '-------- Debug Check_E --------------------------------------'
-            Throw New Exception("fnGetExecProcScalar Error2-Result:" & Temp.ToString & vbCrLf & strProc & " " & strException, ex)
+            Throw New Exception("fnGetExecProcScalar Error2-Result:" & Convert.ToString(Temp) & vbCrLf & strProc & " " & strException, ex)
         Finally
             objConn2.Close()
         End Try
@@ -549,10 +549,9 @@ Partial Public Class DF
 
         Dim memStream As New System.IO.MemoryStream
 
-        ' File.Open with only a mode opens for read and write with no sharing, so a read-only file
-        ' or one held open elsewhere fails here; this call sits before the Try, so no stream
-        ' exists for Finally to close.
-        stmtIn = System.IO.File.Open(strFilePath, System.IO.FileMode.Open)
+        ' The file is opened for reading only and shared with other readers and writers; this
+        ' call sits before the Try, so if it fails no stream exists for Finally to close.
+        stmtIn = System.IO.File.Open(strFilePath, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
 
         lngBytesReceived = 0
 

@@ -213,7 +213,7 @@ Partial Public Class DF
         Dim FileStr As FileStream
         Dim fInfo As New FileInfo(XlsFile)
         '--  Open Readerstream and read signature  ----------------------
-        FileStr = fInfo.Open(FileMode.Open)
+        FileStr = fInfo.Open(FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
         Try
             Dim hd As Byte() = New Byte(5) {}
             Dim ix As Integer, jx As Integer
