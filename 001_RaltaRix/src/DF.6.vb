@@ -30,7 +30,7 @@ Partial Public Class DF
             If picItem Is Nothing Then Throw New Exception("Image Is Nothing")
             Dim ms As New System.IO.MemoryStream
             picItem.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
-            bytDBImage = ms.GetBuffer()
+            bytDBImage = ms.ToArray()
             ms.Close()
             Return bytDBImage
         Catch ex As Exception
@@ -53,8 +53,8 @@ Partial Public Class DF
 
     Public Shared Function fnConvertImageSIze(ByVal strFileNameFrom As String, ByVal strFileNameTo As String, ByVal blnRateTF As Boolean, ByVal strDiv As String, ByVal intToSizeOrWidth As Integer, ByVal intToHeight As Integer) As String
         Try
-            Dim stream As FileStream
-            Dim OriginalImage, ResultImage As Image
+            Dim stream As FileStream = Nothing
+            Dim OriginalImage As Image = Nothing, ResultImage As Image = Nothing
             Dim intFromHeight As Integer, intFromWidth As Integer, intStardard As Integer, intToWidth As Integer
             Dim Icodec As System.Drawing.Imaging.ImageCodecInfo
             Dim Ieps As System.Drawing.Imaging.EncoderParameters
@@ -67,7 +67,6 @@ Partial Public Class DF
 
                 intStardard = 1
 
-                stream.Close()
 
                 If blnRateTF Then
                     Select Case strDiv
@@ -105,6 +104,10 @@ Partial Public Class DF
                 ResultImage.Save(strFileNameTo, Icodec, Ieps)
             Catch ex As Exception
                 Throw New Exception("fnGetExecProcSELECT Error:" & ex.Message, ex)
+            Finally
+                If ResultImage IsNot Nothing Then ResultImage.Dispose()
+                If OriginalImage IsNot Nothing Then OriginalImage.Dispose()
+                If stream IsNot Nothing Then stream.Close()
             End Try
         Finally
         End Try
@@ -525,6 +528,8 @@ Partial Public Class DF
                     headers = "Content-Type: application/x-www-form-urlencoded" & vbNewLine & _
                               "Referer: " & Referer & vbNewLine & _
                               "UserAgent: Mozilla/5.0 (Windows; U; Windows NT 6.1; ru; rv:1.9.2.3) Gecko/20100401 Firefox/4.0 (.NET CLR 3.5.30729)"
+                Else
+                    headers = "Content-Type: application/x-www-form-urlencoded" & vbNewLine
                 End If
 
                 objie.Navigate2(strURL, Flags, targetFrameName, byteData, headers)
