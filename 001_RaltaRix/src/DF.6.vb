@@ -522,7 +522,7 @@ Partial Public Class DF
                 targetFrameName = ""
 
 
-                byteData = System.Text.Encoding.ASCII.GetBytes(strParam)
+                byteData = System.Text.Encoding.UTF8.GetBytes(strParam)
 
                 If Referer.Length > 0 Then
                     headers = "Content-Type: application/x-www-form-urlencoded" & vbNewLine & _

@@ -28,9 +28,8 @@ Partial Public Class DF
             End Try
             flag = 0
             strTargetFrame = vbNullString
-            ' Encoding.ASCII turns every non-ASCII character, including Hangul, into '?' in the
-            ' posted body.
-            strPostData2 = System.Text.Encoding.ASCII.GetBytes(strPostData)
+            ' Encoding.UTF8 keeps non-ASCII characters, including Hangul, in the posted body.
+            strPostData2 = System.Text.Encoding.UTF8.GetBytes(strPostData)
             strHeaders = "Content-Type: application/x-www-form-urlencoded" & vbCrLf
             ' This is a late-bound COM call, so this file needs Option Strict Off.
             oIE.Navigate2(strURL, flag, strTargetFrame, strPostData2, strHeaders)
@@ -197,10 +196,9 @@ Partial Public Class DF
                                 End If
 
                             Case enCellDataType.TelNF, enCellDataType.TelUdfmt
-                                ' The leading "0" is checked on the raw text, not on the digits. A
-                                ' cell such as "(02)1234-5678" therefore fails even though its
-                                ' digits are valid. The digit count must be 8 to 20.
-                                If outRow.Cells(cc.fnText).Value Is Nothing OrElse fnGetNumber(outRow.Cells(cc.fnText).Value.ToString, True).Length < 8 OrElse fnGetNumber(outRow.Cells(cc.fnText).Value.ToString, True).Length > 20 OrElse outRow.Cells(cc.fnText).Value.ToString.Substring(0, 1) <> "0" Then
+                                ' The leading "0" is checked on the digits, so a cell such as
+                                ' "(02)1234-5678" passes. The digit count must be 8 to 20.
+                                If outRow.Cells(cc.fnText).Value Is Nothing OrElse fnGetNumber(outRow.Cells(cc.fnText).Value.ToString, True).Length < 8 OrElse fnGetNumber(outRow.Cells(cc.fnText).Value.ToString, True).Length > 20 OrElse fnGetNumber(outRow.Cells(cc.fnText).Value.ToString, True).Substring(0, 1) <> "0" Then
                                     If Not (cc(0) = enCellDataType.TelUdfmt And (outRow.Cells(cc.fnText).Value Is Nothing OrElse fnGetNumber(outRow.Cells(cc.fnText).Value.ToString, True).Length = 0)) Then
                                         fnMessageBox(MessageType.MsgEtcExclamation, cc(1) & " 확인하세요. 지역번호를 포함한 번호로 입력해야합니다.", "확인") : fnGridViewCellSelect(dgvPreView, outRow.Cells(cc.fnText)) : b = False : Return b
                                     End If
@@ -226,11 +224,10 @@ Partial Public Class DF
                                     fnMessageBox(MessageType.MsgEtcExclamation, cc(1) & " 확인하세요.", "확인") : fnGridViewCellSelect(dgvPreView, outRow.Cells(cc.fnText)) : b = False : Return b
                                 End If
                             Case enCellDataType.BirthDay
-                                ' The date check uses the first six characters of the raw text,
-                                ' not of the digits, so separators inside them can make it fail. A
-                                ' result of "00:00:00" counts as invalid. The cell is not
-                                ' rewritten.
-                                If outRow.Cells(cc.fnText).Value Is Nothing OrElse fnGetNumber(outRow.Cells(cc.fnText).Value.ToString, True).Length < 6 OrElse fnGetDate(outRow.Cells(cc.fnText).Value.ToString.Substring(0, 6)) = "00:00:00" Then
+                                ' The date check uses the first six digits of the text, so
+                                ' separators do not affect it. A result of "00:00:00" counts as
+                                ' invalid. The cell is not rewritten.
+                                If outRow.Cells(cc.fnText).Value Is Nothing OrElse fnGetNumber(outRow.Cells(cc.fnText).Value.ToString, True).Length < 6 OrElse fnGetDate(fnGetNumber(outRow.Cells(cc.fnText).Value.ToString, True).Substring(0, 6)) = "00:00:00" Then
                                     fnMessageBox(MessageType.MsgEtcExclamation, cc(1) & " 확인하세요.", "확인") : fnGridViewCellSelect(dgvPreView, outRow.Cells(cc.fnText)) : b = False : Return b
                                 End If
                             Case enCellDataType.BitCheck0
