@@ -32,9 +32,8 @@ Partial Public Class DF
                     ' when ZeroWidthExceptTF is set.
                     ' The "SelectTF" check column is left out, as the header row leaves it out.
                     If ((Not ZeroWidthExceptTF) Or (ZeroWidthExceptTF And TargetList.Columns(intI).Width > 0)) And TargetList.Columns(intI).Visible And TargetList.Columns(intI).Name <> "SelectTF" Then
-                        ' A cell whose Value is Nothing throws here, and the whole row then comes
-                        ' back as an empty array.
-                        strCell = "<td>" & dgvItem.Cells(intI).Value.ToString.Replace("<", "&lt;").Replace(">", "&gt;") & "</td>"
+                        ' A cell whose Value is Nothing is written as an empty cell.
+                        strCell = "<td>" & Convert.ToString(dgvItem.Cells(intI).Value).Replace("<", "&lt;").Replace(">", "&gt;") & "</td>"
                         strHtml += strCell & vbCrLf
                     End If
                 End If
@@ -84,7 +83,7 @@ Partial Public Class DF
 
 
         ' The existence check and delete use the name as passed in, before the dialog can replace
-        ' it. A path chosen in the dialog is not checked here.
+        ' it. A path chosen in the dialog is checked after the dialog closes.
         If System.IO.File.Exists(strFileName) Then
             If blnExitsDelTF Then
                 System.IO.File.Delete(strFileName)
@@ -110,6 +109,13 @@ Partial Public Class DF
                 Return False
             Else
                 strFileName = sd1.FileName
+                If System.IO.File.Exists(strFileName) Then
+                    If blnExitsDelTF Then
+                        System.IO.File.Delete(strFileName)
+                    Else
+                        Return False
+                    End If
+                End If
             End If
 
         End If
@@ -423,6 +429,13 @@ Partial Public Class DF
             Return False
         Else
             strFileName = sd1.FileName
+            If System.IO.File.Exists(strFileName) Then
+                If blnExitsDelTF Then
+                    System.IO.File.Delete(strFileName)
+                Else
+                    Return False
+                End If
+            End If
         End If
 
         Try
@@ -448,7 +461,7 @@ Partial Public Class DF
                     sbColumns.Append(",")
                     sbDataColumns.Append(",")
                 End If
-                ' Repeated header text gets suffix 1, then 2. The test is a substring match on the
+                ' Repeated header text gets suffix 1, then 2, 3 and so on. The test is a substring match on the
                 ' list built so far, so a header contained in an earlier header also counts as a
                 ' repeat.
                 If InStr(sbColumns.ToString, TargetList.Columns(i).Text) = 0 Then
@@ -459,8 +472,12 @@ Partial Public Class DF
                         sbColumns.Append("[" & TargetList.Columns(i).Text.Replace("'", "''") & "1] text")
                         sbDataColumns.Append("[" & TargetList.Columns(i).Text.Replace("'", "''") & "1]")
                     Else
-                        sbColumns.Append("[" & TargetList.Columns(i).Text.Replace("'", "''") & "2] text")
-                        sbDataColumns.Append("[" & TargetList.Columns(i).Text.Replace("'", "''") & "2]")
+                        Dim k As Integer = 2
+                        Do While InStr(sbColumns.ToString, TargetList.Columns(i).Text & k.ToString) <> 0
+                            k += 1
+                        Loop
+                        sbColumns.Append("[" & TargetList.Columns(i).Text.Replace("'", "''") & k.ToString & "] text")
+                        sbDataColumns.Append("[" & TargetList.Columns(i).Text.Replace("'", "''") & k.ToString & "]")
                     End If
                 End If
 
@@ -500,9 +517,10 @@ Partial Public Class DF
 
             Next
         Catch ex As Exception
+            Throw New Exception(ex.Message, ex)
         Finally
-            ' Errors in the export above are swallowed, so the method still returns True after a
-            ' partial write.
+            ' Errors in the export above are rethrown, though the file may still be opened
+            ' below.
             If Not oConn Is Nothing Then
                 oConn.Close()
             End If
@@ -552,8 +570,7 @@ Partial Public Class DF
 
         Try
             ' The table and its columns are keyed by sheet name and header text. A repeated
-            ' visible header throws on Add. The error is reported, and whatever was built so far
-            ' is still passed on for export.
+            ' visible header throws on Add. The error is reported, and nothing is exported.
             ds.Tables.Add(sn)
             With ds.Tables(sn).Columns
                 Dim dgvColumn As DataGridViewColumn
@@ -583,6 +600,7 @@ Partial Public Class DF
 
         Catch ex As Exception
             fnErrorReportNcontrol("DF:fnExcelOutput(DataGridView을 Excel로 변환)", ex)
+            Return False
         Finally
         End Try
 

@@ -131,13 +131,15 @@ Public Class DfHelperTests
     <Fact>
     Public Sub HtmlExportHeadersAndCellsLineUp()
         Using frm As New Form, grid = fnGrid()
+            ' 비고 is bound to no field, so its cell holds Nothing and is written empty.
+            grid.fnColumnsAddTextBox("Note", "비고", 80)
             frm.Controls.Add(grid) : frm.Show() : Application.DoEvents()
             Dim strFile As String = ""
             Assert.True(fnExportInTemp(Function() DF.fnExcelOutputHtml(grid, "고객", "고객 목록", 2), strFile))
             Dim strHtml = Text.Encoding.GetEncoding(949).GetString(File.ReadAllBytes(strFile))
             Assert.Contains("<th rowspan=1 colspan=2>정보</th>", strHtml)
             Assert.Contains("<th rowspan=2 width=80>메모</th>", strHtml)
-            Assert.Contains("<tr>" & vbCrLf & "<td>홍길동</td>" & vbCrLf & "<td>010-1234-5678</td>" & vbCrLf & "<td>메모 &lt;1&gt;</td>", strHtml)
+            Assert.Contains("<tr>" & vbCrLf & "<td>홍길동</td>" & vbCrLf & "<td>010-1234-5678</td>" & vbCrLf & "<td>메모 &lt;1&gt;</td>" & vbCrLf & "<td></td>", strHtml)
             frm.Close()
         End Using
     End Sub
