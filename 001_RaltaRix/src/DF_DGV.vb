@@ -119,6 +119,8 @@ Public Class DF_DGV
             ' The box has only checked and unchecked states.
             .ThreeState = False
             .IndeterminateValue = DBNull.Value
+            If pTrueValue.Length > 0 Then .TrueValue = pTrueValue
+            If pFalseValue.Length > 0 Then .FalseValue = pFalseValue
             .ReadOnly = pReadOnly
             .SortMode = pSortMode
             .DefaultCellStyle.Alignment = pAlignment

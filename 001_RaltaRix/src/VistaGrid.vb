@@ -1103,6 +1103,8 @@ Public Class VistaGrid
             ' Two-state box; a DBNull value displays as unchecked.
             .ThreeState = False
             .IndeterminateValue = System.DBNull.Value
+            If pTrueValue.Length > 0 Then .TrueValue = pTrueValue
+            If pFalseValue.Length > 0 Then .FalseValue = pFalseValue
             .ReadOnly = pReadOnly
             .SortMode = pSortMode
             .DefaultCellStyle.Alignment = pAlignment
