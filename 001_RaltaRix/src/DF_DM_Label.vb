@@ -93,7 +93,7 @@ Public Class DF_DM_Label
         Dim pdg As New PrintDialog
         Try
 
-            Dim frmLabel_Print As New frmLabelPrint()
+            Using frmLabel_Print As New frmLabelPrint()
             If (frmLabel_Print.ShowDialog = DialogResult.OK) Then
                 ' 3 moves from the label width into the gap, so the label pitch stays the same and
                 ' only the text rectangle narrows.
@@ -109,7 +109,7 @@ Public Class DF_DM_Label
                 ' The first sheet begins at the chosen slot, leaving earlier slots blank.
                 Me.intPageIndex = Me.intStartIndex
 
-                Dim pdv As New PrintPreviewDialog
+                Using pdv As New PrintPreviewDialog
 
                 pd.DocumentName = Me.strMeText.Trim
                 pd.DefaultPageSettings.Landscape = Me.bInWayWidth
@@ -125,7 +125,9 @@ Public Class DF_DM_Label
                 ' handling.
                 If (pdv.ShowDialog = DialogResult.OK) Then
                 End If
+                End Using
             End If
+            End Using
         Catch ex As Exception
             Throw New Exception("DF_DM_Label:fnPrintDocument:1" & ex.Message & vbCrLf, ex)
         End Try
@@ -150,7 +152,7 @@ Public Class DF_DM_Label
 
         Try
 
-            Dim frmLabel_Print As New frmLabelPrint()
+            Using frmLabel_Print As New frmLabelPrint()
             If (frmLabel_Print.ShowDialog = DialogResult.OK) Then
                 Me.sngLabelSizeWidth = frmLabel_Print.fnGetSizeWidth
                 Me.sngLabelSizeHeight = frmLabel_Print.fnGetSizeHeight
@@ -172,6 +174,7 @@ Public Class DF_DM_Label
                     pd.Print()
                 End If
             End If
+            End Using
         Catch ex As Exception
             Throw New Exception("DF_DM_Label:sbPrintDocumentDirect:1" & ex.Message & vbCrLf, ex)
         End Try
@@ -247,6 +250,7 @@ Public Class DF_DM_Label
                         Case Else
                             ev.Graphics.DrawString(Me.strText, font, Brushes.Black, rect, Me.strCenter)
                     End Select
+                    font.Dispose()
 
                     ' Lines stack downward, each starting below the previous line's share of the
                     ' label height.
