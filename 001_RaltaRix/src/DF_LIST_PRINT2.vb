@@ -577,7 +577,7 @@ Public Class DF_LIST_PRINT2
                             ' off the grid lines.
                             If rectBkColor.Color.ToArgb <> Color.White.ToArgb Then
                                 ev.Graphics.FillRectangle(rectBkColor, rectBody.X + 0.1F, rectBody.Y + 0.1F, rectBody.Width - 0.2F, rectBody.Height - 0.2F)
-                                aryFilePrint.Add(New MyCode("FillRectangle", intPageCurrent, rectBkColor, rectBody.X + 0.1, rectBody.Y + 0.1, rectBody.Width - 0.2, rectBody.Height - 0.2))
+                                aryFilePrint.Add(New MyCode("FillRectangle", intPageCurrent, New Drawing.SolidBrush(rectBkColor.Color), rectBody.X + 0.1, rectBody.Y + 0.1, rectBody.Width - 0.2, rectBody.Height - 0.2))
                             End If
 
                             ' Multi-line text always prints at 8 pt without shrinking.

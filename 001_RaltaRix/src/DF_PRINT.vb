@@ -172,18 +172,18 @@ Public Class DF_PRINT
                     ' bytes. Example: 4 bytes give thresholds of 6.8 mm (8 pt, only if the row is
                     ' at least 5 mm) and 4.8 mm (7 pt); anything narrower gets 6 pt.
                     If cellWidth > System.Text.Encoding.Default.GetByteCount(cellText) * 1.7 And sngRowHigh >= 5 Then
-                        ev.Graphics.DrawString(cellText, _
-                                        New Font("굴림", 8 + sngFontSizePlus, FontStyle.Bold, GraphicsUnit.Point), _
-                                        Brushes.Black, StringRectangle, strCenter)
+                        Using headFont As New Font("굴림", 8 + sngFontSizePlus, FontStyle.Bold, GraphicsUnit.Point)
+                            ev.Graphics.DrawString(cellText, headFont, Brushes.Black, StringRectangle, strCenter)
+                        End Using
 
                     ElseIf cellWidth > System.Text.Encoding.Default.GetByteCount(cellText) * 1.2 Then
-                        ev.Graphics.DrawString(cellText, _
-                                        New Font("굴림", 7 + sngFontSizePlus, FontStyle.Bold, GraphicsUnit.Point), _
-                                        Brushes.Black, StringRectangle, strCenter)
+                        Using headFont As New Font("굴림", 7 + sngFontSizePlus, FontStyle.Bold, GraphicsUnit.Point)
+                            ev.Graphics.DrawString(cellText, headFont, Brushes.Black, StringRectangle, strCenter)
+                        End Using
                     Else
-                        ev.Graphics.DrawString(cellText, _
-                                        New Font("굴림", 6 + sngFontSizePlus, FontStyle.Bold, GraphicsUnit.Point), _
-                                        Brushes.Black, StringRectangle, strCenter)
+                        Using headFont As New Font("굴림", 6 + sngFontSizePlus, FontStyle.Bold, GraphicsUnit.Point)
+                            ev.Graphics.DrawString(cellText, headFont, Brushes.Black, StringRectangle, strCenter)
+                        End Using
 
                     End If
                     'tabel Las Width line 
@@ -257,18 +257,18 @@ Public Class DF_PRINT
                             New RectangleF(sngStartX + scannerC, sngStartY + ((lvItem.Index + 1) * sngRowHigh), cellWidth, sngRowHigh)
 
                         If cellWidth > System.Text.Encoding.Default.GetByteCount(cellText) * 1.7 And sngRowHigh >= 5 Then
-                            ev.Graphics.DrawString(cellText, _
-                                                    New Font("돋움체", 8 + sngFontSizePlus, FontStyle.Regular, GraphicsUnit.Point), _
-                                                    brush, StringRectangle, StringTextFormat)
+                            Using cellFont As New Font("돋움체", 8 + sngFontSizePlus, FontStyle.Regular, GraphicsUnit.Point)
+                                ev.Graphics.DrawString(cellText, cellFont, brush, StringRectangle, StringTextFormat)
+                            End Using
 
                         ElseIf cellWidth > System.Text.Encoding.Default.GetByteCount(cellText) * 1.2 Then
-                            ev.Graphics.DrawString(cellText, _
-                                                    New Font("돋움체", 6 + sngFontSizePlus, FontStyle.Regular, GraphicsUnit.Point), _
-                                                    brush, StringRectangle, StringTextFormat)
+                            Using cellFont As New Font("돋움체", 6 + sngFontSizePlus, FontStyle.Regular, GraphicsUnit.Point)
+                                ev.Graphics.DrawString(cellText, cellFont, brush, StringRectangle, StringTextFormat)
+                            End Using
                         Else
-                            ev.Graphics.DrawString(cellText, _
-                                                    New Font("돋움체", 5 + sngFontSizePlus, FontStyle.Regular, GraphicsUnit.Point), _
-                                                    brush, StringRectangle, StringTextFormat)
+                            Using cellFont As New Font("돋움체", 5 + sngFontSizePlus, FontStyle.Regular, GraphicsUnit.Point)
+                                ev.Graphics.DrawString(cellText, cellFont, brush, StringRectangle, StringTextFormat)
+                            End Using
 
                         End If
 
@@ -279,6 +279,9 @@ Public Class DF_PRINT
 
         Catch ex As Exception
             Throw New Exception("DF_PRINT:fnPrintTable:0" & ex.Message & vbCrLf, ex)
+        Finally
+            If brush IsNot Nothing Then brush.Dispose()
+            StringTextFormat.Dispose()
         End Try
 
     End Sub
@@ -494,12 +497,12 @@ Public Class DF_PRINT
                     New RectangleF(sngStartX - _
                         ((LastLen - I) * Long_CM5), _
                         sngStartY, Long_CM5, 6)
-                ev.Graphics.DrawString(Text, _
-                                        New Font("돋움체", 8, FontStyle.Regular, GraphicsUnit.Point), _
-                                        Brushes.Black, Rec, strCenter)
-                ev.Graphics.DrawRectangle(New Pen(Color.Black, 0.1), Rec.X, Rec.Y, Rec.Width, Rec.Height)
-                ' Under each 6 mm caption box is an empty 15 mm square for the signature.
-                ev.Graphics.DrawRectangle(New Pen(Color.Black, 0.1), Rec.X, Rec.Y + 6, Rec.Width, Long_CM5)
+                Using boxFont As New Font("돋움체", 8, FontStyle.Regular, GraphicsUnit.Point), boxPen As New Pen(Color.Black, 0.1)
+                    ev.Graphics.DrawString(Text, boxFont, Brushes.Black, Rec, strCenter)
+                    ev.Graphics.DrawRectangle(boxPen, Rec.X, Rec.Y, Rec.Width, Rec.Height)
+                    ' Under each 6 mm caption box is an empty 15 mm square for the signature.
+                    ev.Graphics.DrawRectangle(boxPen, Rec.X, Rec.Y + 6, Rec.Width, Long_CM5)
+                End Using
                 I += 1
             Next
         Catch ex As Exception
@@ -626,10 +629,10 @@ Public Class DF_PRINT
             ' Fills are drawn in a pass of their own before any line or text, so rules and text
             ' later sit on top of the colour.
             For Each m_MyCode As MyCode In aryTable
-                For I As Integer = 0 To m_MyCode.fnText.Split("|"c).Length - 1
+                For I As Integer = 0 To m_MyCode.fnText.Replace("!", "|").Split("|"c).Length - 1
                     CellCodeText = m_MyCode.fnText.Replace("!", "|")
-                    ' This pass splits on "|" only, while the text pass also splits on "!".
-                    ColWidth = m_MyCode.fnText.Split("|"c)(I).Length * WidthFix
+                    ' Like the text pass, this pass splits on both "|" and "!".
+                    ColWidth = CellCodeText.Split("|"c)(I).Length * WidthFix
                     If IsNumeric(DF.fnGetNumber(CellCodeText.Split("|"c)(I).Replace("-", ""), True)) Then
                         SingleColTextHeightFix = CSng(DF.fnGetNumber(CellCodeText.Split("|"c)(I).Replace("-", ""), True))
                     Else
@@ -666,7 +669,7 @@ Public Class DF_PRINT
                         If brush.Color <> Color.FromArgb(-1) Then
                             ev.Graphics.FillRectangle(brush, SingleRec)
 
-                            aryFile.Add(New MyCode("FillRectangle", intPageCurrent, brush, SingleRec))
+                            aryFile.Add(New MyCode("FillRectangle", intPageCurrent, New SolidBrush(brush.Color), SingleRec))
                         End If
                     End If
                     XTemp = XTemp + ColWidth
@@ -822,8 +825,9 @@ Public Class DF_PRINT
                                 End If
                                 SingleColText = Nothing
 
-                                ev.Graphics.DrawString(CellCodeTextIndex, New Font(FontName, SingleColTextHeight, CType(FontStyleValue, FontStyle), GraphicsUnit.Point), _
-                                                                New SolidBrush(FontColor), SingleRec, strFmt_Temp_Cell)
+                                Using cellFont As New Font(FontName, SingleColTextHeight, CType(FontStyleValue, FontStyle), GraphicsUnit.Point), cellBrush As New SolidBrush(FontColor)
+                                    ev.Graphics.DrawString(CellCodeTextIndex, cellFont, cellBrush, SingleRec, strFmt_Temp_Cell)
+                                End Using
 
                                 ' Each drawing call is also recorded in aryFile with its operation
                                 ' name, page number and arguments, so the page can be redrawn
