@@ -12,6 +12,7 @@ Public Module DF_SOUND
     Private PlayStatus As Boolean = False
     Private CurrentFileName As String = ""
     Private intRepeatCount As Integer = 1
+    Private ReadOnly PlayLock As New Object
 
     Private Const SND_APPLICATION = &H80
     Private Const SND_ASYNC = &H1
@@ -35,7 +36,12 @@ Public Module DF_SOUND
             intRepeatCount = inRepeatCount
             ' While an effect plays, a new request still replaces the file name and repeat count
             ' but starts no thread.
-            If Not PlayStatus Then MS.Start()
+            SyncLock PlayLock
+                If Not PlayStatus Then
+                    PlayStatus = True
+                    MS.Start()
+                End If
+            End SyncLock
         Catch ex As Exception
         End Try
     End Sub
@@ -44,8 +50,8 @@ Public Module DF_SOUND
         Try
             If PlayStatus Then
                 PlayStatus = False
-                Dim [Nothing] As String = ""
-                PlaySound([Nothing], SND_NOSTOP)
+                Dim [Nothing] As String = Nothing
+                PlaySound([Nothing], 0)
             End If
             RaiseEvent PlayerStop()
         Catch ex As Exception
@@ -60,6 +66,7 @@ Public Module DF_SOUND
             If IsSoundSupported() Then
                 PlayStatus = True
                 For intNum As Integer = 1 To intRepeatCount
+                    If Not PlayStatus Then Exit For
                     ' 131072 equals &H20000, the SND_FILENAME value; without SND_ASYNC each call
                     ' blocks, so repeats play back to back.
                     PlaySound(CurrentFileName, 131072 + SND_NODEFAULT)
