@@ -55,9 +55,10 @@ Public Class MyCode
 
         ' New keys continue after the existing ones: with three items the next key is "3". Returns
         ' the item count after adding.
-        Dim intNum As Integer = aryItem.Count
+        Dim intNum As Integer = 0
         Dim obItem As Object
         If blnDataRowTF = False Then
+            intNum = aryItem.Count
             Try
                 For Each obItem In pa
                     aryItem.Add(intNum.ToString, obItem)
