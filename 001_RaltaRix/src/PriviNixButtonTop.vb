@@ -60,17 +60,21 @@ Public Class PriviNixButtonTop
     ''' Each mouse and focus change forces a repaint, so hover and focus drawing is redone.
     ''' </summary>
     Protected Overrides Sub OnMouseEnter(ByVal e As System.EventArgs)
+        MyBase.OnMouseEnter(e)
         Me.Invalidate()
     End Sub
 
     Protected Overrides Sub OnMouseLeave(ByVal e As System.EventArgs)
+        MyBase.OnMouseLeave(e)
         Me.Invalidate()
     End Sub
     Protected Overrides Sub OnMouseMove(ByVal mevent As System.Windows.Forms.MouseEventArgs)
+        MyBase.OnMouseMove(mevent)
         Me.Invalidate()
     End Sub
 
     Protected Overrides Sub OnLostFocus(ByVal e As System.EventArgs)
+        MyBase.OnLostFocus(e)
         Me.Invalidate()
     End Sub
 
@@ -83,13 +87,15 @@ Public Class PriviNixButtonTop
         ' of the same size.
         Dim bmp As New Bitmap(img.Width, img.Height)
         Try
-            Dim graphics As Graphics = Graphics.FromImage(bmp)
+            Using graphics As Graphics = Graphics.FromImage(bmp)
             Dim colormatrix As New Imaging.ColorMatrix()
             ' The rest of a new ColorMatrix is identity, so only alpha changes.
             colormatrix.Matrix33 = opacity
-            Dim imgAttribute As New Imaging.ImageAttributes()
+            Using imgAttribute As New Imaging.ImageAttributes()
             imgAttribute.SetColorMatrix(colormatrix, Imaging.ColorMatrixFlag.[Default], Imaging.ColorAdjustType.Bitmap)
             graphics.DrawImage(img, New Rectangle(0, 0, bmp.Width, bmp.Height), 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, imgAttribute)
+            End Using
+            End Using
         Catch ex As Exception
         End Try
         Return bmp
@@ -102,14 +108,16 @@ Public Class PriviNixButtonTop
     Private Function fnSetImageHard(ByVal img As Image) As Image
         Dim bmp As New Bitmap(img.Width, img.Height)
         Try
-            Dim graphics As Graphics = Graphics.FromImage(bmp)
+            Using graphics As Graphics = Graphics.FromImage(bmp)
             Dim colormatrix As New Imaging.ColorMatrix()
             colormatrix.Matrix00 = 0.9 '빨강
             colormatrix.Matrix11 = 0.9 '녹색
             colormatrix.Matrix22 = 0.9 '파랑
-            Dim imgAttribute As New Imaging.ImageAttributes()
+            Using imgAttribute As New Imaging.ImageAttributes()
             imgAttribute.SetColorMatrix(colormatrix, Imaging.ColorMatrixFlag.[Default], Imaging.ColorAdjustType.Bitmap)
             graphics.DrawImage(img, New Rectangle(0, 0, bmp.Width, bmp.Height), 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, imgAttribute)
+            End Using
+            End Using
         Catch ex As Exception
         End Try
         Return bmp

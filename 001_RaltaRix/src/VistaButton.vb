@@ -74,22 +74,26 @@ Partial Public Class VistraltaRixs
         End Property
 
         ''' <summary>
-        ''' These mouse and focus overrides only repaint and do not call the base, so the matching
-        ''' events are not raised to handlers.
+        ''' These mouse and focus overrides call the base, which raises the matching events, and
+        ''' then repaint.
         ''' </summary>
         Protected Overrides Sub OnMouseEnter(ByVal e As System.EventArgs)
+            MyBase.OnMouseEnter(e)
             Me.Invalidate()
         End Sub
 
         Protected Overrides Sub OnMouseLeave(ByVal e As System.EventArgs)
+            MyBase.OnMouseLeave(e)
             Me.Invalidate()
         End Sub
 
         Protected Overrides Sub OnMouseMove(ByVal mevent As System.Windows.Forms.MouseEventArgs)
+            MyBase.OnMouseMove(mevent)
             Me.Invalidate()
         End Sub
 
         Protected Overrides Sub OnLostFocus(ByVal e As System.EventArgs)
+            MyBase.OnLostFocus(e)
             Me.Invalidate()
         End Sub
 
