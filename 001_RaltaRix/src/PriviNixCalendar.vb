@@ -335,8 +335,8 @@ Public Class PriviNixCalendar
             Dim strHolidayArr() As String
             strHolidayArr = DF_DATE.fnGetHoliday_FromDB_Month(dtCurrDate.Year, dtCurrDate.Month)
             dtDate = New Date(dtCurrDate.Year, dtCurrDate.Month, 1)
-            intStartPosition = Weekday(dtDate)
-            ' Entries are applied in order from the cell numbered by the 1st's weekday. Empty
+            intStartPosition = 1 - intDayOffset
+            ' Entries are applied in order from the cell holding the 1st. Empty
             ' entries still advance the position, and the loop stops after cell 42.
             For Each strHoliday In strHolidayArr
                 If strHoliday.Length > 0 Then
@@ -350,9 +350,10 @@ Public Class PriviNixCalendar
                     Else
                         clrFore = Color.Black
                     End If
-                    ucCalendarDay(intStartPosition).fnSetDay(dtCurrDate, dtCurrDate.Day, strHoliday.Substring(1), clrFore)
+                    ucCalendarDay(intStartPosition).fnSetDay(dtDate, dtDate.Day, strHoliday.Substring(1), clrFore)
                 End If
                 intDayOffset = intDayOffset + 1
+                dtDate = dtDate.AddDays(1)
                 intStartPosition = intStartPosition + 1
                 If intStartPosition > intTotalLoopCount Then Exit For
             Next
@@ -870,6 +871,8 @@ Public Class PriviNixCalendar
                     If lTmpSoltolun > TmpSolDay Then
                         lTmpSoltolun = lTmpSoltolun - TmpSolDay
                         j = j + 1
+                    Else
+                        Exit Do
                     End If
                 Else
                     Exit Do
