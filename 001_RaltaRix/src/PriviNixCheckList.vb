@@ -67,7 +67,7 @@ Public Class PriviNixCheckList
                 blnTure = True
 
                 For intCode As Integer = 0 To strCodeEtc.Length - 1
-                    If MyCode.fnCtype(c.Tag).fnCode.Count < intCode + 1 Then
+                    If MyCode.fnCtype(c.Tag).fnCode.Count <= intCode + 1 Then
                         blnTure = False
                         Exit For
                     Else
@@ -88,6 +88,9 @@ Public Class PriviNixCheckList
         Next
     End Sub
     Public Sub fnSetClear()
+        For intIdx As Integer = pnContents.Controls.Count - 1 To 0 Step -1
+            pnContents.Controls(intIdx).Dispose()
+        Next
         pnContents.Controls.Clear()
     End Sub
     ''' <summary>
