@@ -70,7 +70,7 @@ Public Class PriviNixColorSelecter2
                     End If
                 End If
 
-            ElseIf value.Substring(0, 1) = "#" And value.Length = 7 Then
+            ElseIf value.Length = 7 AndAlso value.Substring(0, 1) = "#" Then
 
                 '입력
                 If pnColor.BackColor <> Color.FromArgb("&H" & value.Substring(1, 2), "&H" & value.Substring(3, 2), "&H" & value.Substring(5, 2)) Then
