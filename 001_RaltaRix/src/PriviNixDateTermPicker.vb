@@ -41,8 +41,8 @@ Public Class PriviNixDateTermPicker
             ' blnLoadTF, so nothing fires before the control is loaded.
             blnisEvent = blnLoadTF
             ' Read after fnChangeViewTermButton has run, so this holds the format picked for the
-            ' current period. A format set before Load is replaced here.
-            strCusTomFormat = dtpStartDate.CustomFormat
+            ' current period, unless a format was set before Load.
+            If strCusTomFormat Is Nothing Then strCusTomFormat = dtpStartDate.CustomFormat
         End If
     End Sub
 
@@ -283,9 +283,6 @@ Public Class PriviNixDateTermPicker
 
     'View 관련 컨드롤 표시/비표시
     Private Sub fnChangeViewTermButton()
-        ' Runs with the current blnViewTermTF. If the flag is cleared below,
-        ' fnViewTermStatusChange has already applied the previous state.
-        Call fnViewTermStatusChange()
         If blnViewTermEnabledTF = True Then
             btnViewTermTF.Visible = True
 
@@ -300,6 +297,7 @@ Public Class PriviNixDateTermPicker
             ' With range editing disabled, the control falls back to single-period mode.
             blnViewTermTF = False
         End If
+        Call fnViewTermStatusChange()
     End Sub
 
     ' 종료 기간 표시 유무 표시 변환 버튼 이벤트

@@ -46,7 +46,7 @@ Public Class PriviNixDateTermPicker2
         ' True, so no cascades or events fire before the control is loaded.
         blnisEvent = blnLoadTF
 
-        strCusTomFormat = dtpStartDate.CustomFormat
+        If strCusTomFormat Is Nothing Then strCusTomFormat = dtpStartDate.CustomFormat
 
     End Sub
 
@@ -237,7 +237,6 @@ Public Class PriviNixDateTermPicker2
 
     '기간변경에 따른 type변경
     Private Sub fnChangeViewTermButton()
-        fnViewTermStatusChange()
 
         If blnViewTermEnabledTF Then
             btnViewTermTF.Visible = True
@@ -254,6 +253,8 @@ Public Class PriviNixDateTermPicker2
             blnViewTermTF = False
 
         End If
+
+        fnViewTermStatusChange()
     End Sub
 
     'btn_ClickTerm
