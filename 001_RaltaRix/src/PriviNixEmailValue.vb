@@ -158,7 +158,7 @@ Public Class PriviNixEmailValue
         If blnOkTF = True And fnSetMailServer.Length = 0 Then
             blnOkTF = False
             MsgBox("Email주소를 입력하여 주세요.", MsgBoxStyle.Exclamation, "확인")
-            txtEmail1.Focus()
+            If txtEmail3.Visible Then txtEmail3.Focus() Else cboEmail2.Focus()
             blnOkTF = False
         End If
 
