@@ -164,7 +164,7 @@
 			If txtJumin.Text.Length < 7 Then
 				txtJumin.Text = strJumin1
 			Else
-				txtJumin.Text = strJumin1 & "-" & txtJumin.Text.Substring(6, txtJumin.Text.Length - 6)
+				txtJumin.Text = strJumin1 & "-" & txtJumin.Text.Replace("-", "").Substring(6)
 			End If
 
 		End Set
@@ -306,7 +306,7 @@
 					strYear = "20" & txtJumin.Text.Substring(0, 2)
 				Else
 					strYear = txtJumin.Text.Substring(0, 2)
-					If 1900 + CInt(strYear) <= Now.Year - 100 Then
+					If 1900 + CInt(strYear) <= intNowYear - 100 Then
 						strYear = "20" & strYear
 					Else
 						strYear = "19" & strYear
