@@ -107,7 +107,7 @@ Public Class PriviNixRadioList
                 parmCodeTRUE = True
                 For i As Integer = 0 To strCodeEtc.Length - 1
                     ' An option with fewer codes than were passed does not match.
-                    If MyCode.fnCtype(mRdo.Tag).fnCode.Count < i + 1 Then
+                    If MyCode.fnCtype(mRdo.Tag).fnCode.Count <= i + 1 Then
                         parmCodeTRUE = False
                         Exit For
                     ElseIf MyCode.fnCtype(mRdo.Tag).fnCode(i + 1) <> strCodeEtc(i) Then
@@ -125,6 +125,9 @@ Public Class PriviNixRadioList
     End Sub
 
     Public Sub fnSetClear()
+        For idx As Integer = Me.pnContents.Controls.Count - 1 To 0 Step -1
+            Me.pnContents.Controls(idx).Dispose()
+        Next
         Me.pnContents.Controls.Clear()
     End Sub
 
