@@ -298,6 +298,8 @@ Public Class VistaBox
             Me.Parent.Controls.Add(Me.lblDefaultText)
             ' Keeps the label drawn above the box, which is a sibling in the same container.
             Me.lblDefaultText.BringToFront()
+        ElseIf Not Me.lblDefaultText.Parent Is Nothing Then
+            Me.lblDefaultText.Parent.Controls.Remove(Me.lblDefaultText)
         End If
 
         Call fnDefaultTextSetting()
@@ -461,7 +463,7 @@ Public Class VistaBox
                 Me.lblDefaultText.Cursor = Windows.Forms.Cursors.IBeam
             Else
                 BackupBackColor = Me.BackColor
-                Me.BackColor = Color.WhiteSmoke
+                MyBase.BackColor = Color.WhiteSmoke
                 Me.lblDefaultText.Cursor = Windows.Forms.Cursors.Default
             End If
         End If
@@ -471,7 +473,7 @@ Public Class VistaBox
     Protected Overrides Sub OnReadOnlyChanged(ByVal e As System.EventArgs)
         If Me.ReadOnly Then
             BackupForeColor = Me.ForeColor
-            Me.ForeColor = Color.Black
+            MyBase.ForeColor = Color.Black
         Else
             Me.ForeColor = BackupForeColor
         End If
