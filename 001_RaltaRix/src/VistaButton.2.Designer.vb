@@ -54,7 +54,7 @@ Partial Class VistaButton
         Me.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.ImageList = Me.imgList16_16
         Me.Size = New System.Drawing.Size(88, 24)
-        Me.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.FlatStyle = System.Windows.Forms.FlatStyle.Standard
         Me.ResumeLayout(False)
 
     End Sub
