@@ -3,6 +3,7 @@ Partial Class VistaGrid
     Inherits System.Windows.Forms.DataGridView
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then components.Dispose()
         MyBase.Dispose(disposing)
     End Sub
 
