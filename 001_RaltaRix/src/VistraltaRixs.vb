@@ -22,6 +22,23 @@ Partial Public Class VistraltaRixs
         ''' </summary>
         Private CC As System.Threading.Thread    ' 색변경 
         Private TargetColor As Color             ' 목표색  
+        Private Delegate Function ColorGetter() As Color
+        Private Delegate Sub ColorSetter(ByVal c As Color)
+
+        Private Function fnGetColor() As Color
+            If Me.InvokeRequired Then
+                Return CType(Me.Invoke(New ColorGetter(AddressOf fnGetColor)), Color)
+            End If
+            Return Me.BackColor
+        End Function
+
+        Private Sub fnSetColor(ByVal c As Color)
+            If Me.InvokeRequired Then
+                Me.Invoke(New ColorSetter(AddressOf fnSetColor), c)
+            Else
+                Me.BackColor = c
+            End If
+        End Sub
 
         Public Sub New()
             ' 생성자
@@ -103,9 +120,10 @@ Partial Public Class VistraltaRixs
 
             Dim AlphaR As Short = 1, AlphaG As Short = 1, AlphaB As Short = 1
 
-            Dim R As Byte = Me.BackColor.R
-            Dim G As Byte = Me.BackColor.G
-            Dim B As Byte = Me.BackColor.B
+            Dim StartColor As Color = fnGetColor()
+            Dim R As Byte = StartColor.R
+            Dim G As Byte = StartColor.G
+            Dim B As Byte = StartColor.B
             AlphaR = 6
             AlphaG = 1
             AlphaB = 2
@@ -157,10 +175,10 @@ Partial Public Class VistraltaRixs
                         End If
                     End If
 
-                    Me.BackColor = Color.FromArgb(R, G, B)
-                    ' Whenever a step lands exactly on white, aquamarine is shown instead.
-                    If Me.BackColor.ToArgb = Color.White.ToArgb Then
-                        Me.BackColor = Color.Aquamarine
+                    fnSetColor(Color.FromArgb(R, G, B))
+                    ' While the pulse runs, a step landing exactly on white shows aquamarine instead.
+                    If ActPoint AndAlso fnGetColor().ToArgb = Color.White.ToArgb Then
+                        fnSetColor(Color.Aquamarine)
                     End If
                     CCount += 1
                     System.Threading.Thread.Sleep(10)
@@ -356,6 +374,7 @@ Partial Public Class VistraltaRixs
 
             SolidBrush1.Dispose()
             P1.Dispose()
+            P2.Dispose()
             ' Every style branch creates LB, so it is set by this point.
             LB.Dispose()
         End Sub
