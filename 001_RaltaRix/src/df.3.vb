@@ -19,9 +19,9 @@ Partial Public Class DF
             Select Case strRoundupDiv
                 Case "A" '올림
                     ' The scale is 10^(intRoundupNumber + 1), so intRoundupNumber 1 works in
-                    ' hundreds. For 1234 this gives 12.34 + 0.9 = 13.24, which truncates to 13,
+                    ' hundreds. For 1234 this gives 12.34, which rounds up to 13,
                     ' giving 1300.
-                    dblReturn = Int(dblValue / (10 ^ (intRoundupNumber + 1)) + 0.9) * (10 ^ (intRoundupNumber + 1))
+                    dblReturn = Math.Ceiling(dblValue / (10 ^ (intRoundupNumber + 1))) * (10 ^ (intRoundupNumber + 1))
                 Case "B" '반올림
                     ' For 1234 with intRoundupNumber 1: 12.34 + 0.5 = 12.84, which truncates to
                     ' 12, giving 1200.
