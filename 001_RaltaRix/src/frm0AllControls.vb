@@ -59,11 +59,13 @@ Partial Public Class frm0AllControl
                 End If
                 buffer = Clipboard.GetText()
                 ' Rows are added only when the pasted lines run past the end. Example: start row
-                ' 3, four pieces, 5 rows: 3 + 4 = 7 > 6, so 7 - 5 - 1 = 1 row is added, giving 6
-                ' rows. The last piece gets no row of its own, since clipboard text usually ends
-                ' with a line break and that last piece is blank.
-                If rowIndex + buffer.Split(vbCrLf).Length > so.Rows.Count + 1 Then
-                    so.Rows.Add(rowIndex + buffer.Split(vbCrLf).Length - so.Rows.Count - 1)
+                ' 3, four pieces, the last blank, 5 rows: 3 + 4 - 1 = 6 > 5, so 6 - 5 = 1 row is
+                ' added, giving 6 rows. The last piece gets a row of its own only when it is not
+                ' blank; clipboard text usually ends with a line break, leaving it blank.
+                Dim rowsNeeded As Integer = rowIndex + buffer.Split(vbCrLf).Length - 1
+                If buffer.Split(vbCrLf)(buffer.Split(vbCrLf).Length - 1).Trim.Length > 0 Then rowsNeeded += 1
+                If rowsNeeded > so.Rows.Count Then
+                    so.Rows.Add(rowsNeeded - so.Rows.Count)
                 End If
                 Dim lines As String() = buffer.Split(vbCrLf)
                 For Each line As String In lines
@@ -86,10 +88,13 @@ Partial Public Class frm0AllControl
                                 Exit For
                             End If
                             ' Moves right to the first visible column after the current one. If
-                            ' there is none, the column index stops at the last column checked.
-                            For i As Integer = CurColumn + 1 To so.ColumnCount - 1
-                                CurColumn = i
-                                If so.Columns(CurColumn).Visible Then
+                            ' there is none, the column index moves past the last column, so the
+                            ' remaining pieces are dropped.
+                            Dim prevColumn As Integer = CurColumn
+                            CurColumn = so.ColumnCount
+                            For i As Integer = prevColumn + 1 To so.ColumnCount - 1
+                                If so.Columns(i).Visible Then
+                                    CurColumn = i
                                     Exit For
                                 End If
                             Next
