@@ -52,8 +52,13 @@ Public Class frm0ParentsMdiChild
 
     Private Sub frm0MdiChild_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
-            ' Saving needs the tables read at load; errors are swallowed.
+            ' The file is read again before saving so rows saved by other windows are kept; errors are swallowed.
             If IO.File.Exists(XmlFileName) Then
+                dsFormSize.Clear()
+                dsFormSize.ReadXml(XmlFileName)
+                For Each dtRow As DataRow In dsFormSize.Tables("FormSize").Select("FormName='" & Me.Name & "'")
+                    dtRow.Delete()
+                Next
                 If Me.WindowState = FormWindowState.Maximized Then
                     dsFormSize.Tables("MaxForm").Rows(0).Item(0) = 1
                 Else
