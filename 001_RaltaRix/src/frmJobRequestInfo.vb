@@ -59,7 +59,7 @@ Public Class frmJobRequestInfo
                 End If
             End If
         Catch ex As Exception
-
+            fnErrorReportNcontrol(Me.Text, ex)
         Finally
             ' Runs even when loading throws, so the cursor is always reset.
             Me.Cursor = Cursors.Default
@@ -138,7 +138,7 @@ Public Class frmJobRequestInfo
                 fnUpdateInfo()
             End If
         Catch ex As Exception
-
+            fnErrorReportNcontrol(Me.Text, ex)
         End Try
     End Sub
 
@@ -166,6 +166,7 @@ Public Class frmJobRequestInfo
         If frm.ShowDialog() = DialogResult.OK Then
             fnUpdateInfo()
         End If
+        frm.Dispose()
     End Sub
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         Dim intProcReturn As Integer = 0
@@ -177,10 +178,10 @@ Public Class frmJobRequestInfo
                         , New SqlParameter("@JobRequestIdx", intJobRequestIdx) _
                         , New SqlParameter("@JobStatus", "D"))
         Catch ex As Exception
-
+            fnErrorReportNcontrol(Me.Text, ex)
         End Try
 
-        ' On an exception or a zero return the dialog stays open and shows no message.
+        ' On an exception the error is reported; on a zero return the dialog stays open and shows no message.
         If intProcReturn > 0 Then
             fnShowMsg(MessageList.MsgModify)
             DialogResult = DialogResult.OK
@@ -207,7 +208,7 @@ Public Class frmJobRequestInfo
                         , fnSetTextFromDataRow(Nothing, txtFeedBack) _
                         , fnSetTextFromDataRow(Nothing, rdoJobStatus))
         Catch ex As Exception
-            ' Unlike completion, a failed reply save is reported before the result check.
+            ' As with completion, a failed reply save is reported before the result check.
             fnErrorReportNcontrol(Me.Text, ex)
         End Try
 
