@@ -70,6 +70,7 @@ Public Class frmJobRequestInfoDetailReg
                                                , fnSetTextFromDataRow(Nothing, Me.txtJobTitle) _
                                                , fnSetTextFromDataRow(Nothing, Me.txtDetailText))
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
         ' Only a positive returned index counts as saved. A failed call leaves 0, so the dialog
         ' stays open. The new index replaces intJobDetailIdx, so a later save sends it.
