@@ -150,6 +150,7 @@ Public Class frmJobRequestList
             lvListItem.fnSelectedIndex = intSelectedIdx
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
 
         Finally
             Me.Cursor = Cursors.Default
@@ -251,12 +252,13 @@ Public Class frmJobRequestList
 
 #Region "신규/수정/삭제/완료처리"
     Private Sub btnUserAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAdd.Click
-        Dim FormNewList As New frmJobRequestInfoDetailReg(Me.strProgramCodeMain, strConnectString, Me.strCompanyKey, Me.intUserIdx, "", 0, 0, Me.strVersion, False)
+        Using FormNewList As New frmJobRequestInfoDetailReg(Me.strProgramCodeMain, strConnectString, Me.strCompanyKey, Me.intUserIdx, "", 0, 0, Me.strVersion, False)
 
-        ' The list is reloaded only when the dialog returns OK. Cancelling leaves it untouched.
-        If FormNewList.ShowDialog() = DialogResult.OK Then
-            Call fnUpdateList(lvList)
-        End If
+            ' The list is reloaded only when the dialog returns OK. Cancelling leaves it untouched.
+            If FormNewList.ShowDialog() = DialogResult.OK Then
+                Call fnUpdateList(lvList)
+            End If
+        End Using
     End Sub
     Private Sub btnUserModify_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnShow.Click, lvList.DoubleClick
         If lvList.fnValidListSelect(ValidListItem.SelectedItemsCount) = False Then Exit Sub
@@ -322,6 +324,7 @@ Public Class frmJobRequestList
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
 
         Finally
 
