@@ -15,8 +15,8 @@ Public Class frmMessageInput
         InitializeComponent()
 
         lblTitle.Text = inTitle
-        ' The window caption shows inSubject, not inTitle; inTitle goes to the heading label.
-        Me.Text = inSubject
+        ' The window caption and the heading label both show inTitle.
+        Me.Text = inTitle
         lblItem.Text = inSubject
         txtMessage.Text = inMessage
         txtMessage.fnInputNumber = inNumberOlnyTF
