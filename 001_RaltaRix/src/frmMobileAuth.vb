@@ -59,6 +59,8 @@ Public Class frmMobileAuth
             If RemaindSecond = 0 Then
                 Timer1Second.Stop()
                 RemaindSecond = 180
+                SendAuthNumberTF = False
+                AuthNumber = ""
                 MsgBox("인증번호 입력 시간 초과하였습니다.", MsgBoxStyle.Exclamation)
                 txtPhone.Enabled = True
                 btnAuthSend.Enabled = True
@@ -124,6 +126,7 @@ Public Class frmMobileAuth
             AcceptButton = btnOk
 
         Catch ex As Exception
+            MsgBox("인증번호 전송 중 오류가 발생하였습니다." & vbCrLf & ex.Message, MsgBoxStyle.Critical)
 
         End Try
 

@@ -209,6 +209,20 @@ Public Class DbScreensTests
             fnCtl(Of VistaBox)(frm, "txtAuth").Text = "000000"
             shown = fnAnswerAll(Sub() fnCtl(Of Button)(frm, "btnOk").PerformClick(), DialogResult.OK)
             Assert.Equal({"인증번호가 일치하지 않습니다."}, shown)
+            ' 남은 시간이 다 되면 보낸 번호는 맞지 않고, 번호를 다시 받아야 한다.
+            Dim strOldCode = fnLastSmsCode("01055556666", 6)
+            frm.GetType.GetField("RemaindSecond", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(frm, 1)
+            shown = fnAnswerAll(Sub()
+                                    Dim sw = Stopwatch.StartNew
+                                    Do Until fnCtl(Of Button)(frm, "btnAuthSend").Enabled OrElse sw.ElapsedMilliseconds > 5000
+                                        Application.DoEvents() : Threading.Thread.Sleep(20)
+                                    Loop
+                                End Sub, DialogResult.OK)
+            Assert.Equal({"인증번호 입력 시간 초과하였습니다."}, shown)
+            fnCtl(Of VistaBox)(frm, "txtAuth").Text = strOldCode
+            shown = fnAnswerAll(Sub() fnCtl(Of Button)(frm, "btnOk").PerformClick(), DialogResult.OK)
+            Assert.Equal({"인증번호가 일치하지 않습니다."}, shown)
+            fnAnswerAll(Sub() fnCtl(Of Button)(frm, "btnAuthSend").PerformClick(), DialogResult.OK)
             fnCtl(Of VistaBox)(frm, "txtAuth").Text = fnLastSmsCode("01055556666", 6)
             fnCtl(Of Button)(frm, "btnOk").PerformClick()
             Assert.Equal(DialogResult.OK, frm.DialogResult)
