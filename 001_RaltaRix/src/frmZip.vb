@@ -180,8 +180,8 @@ Public Class frmZip
             If dt.Rows.Count > 0 Then
                 For Each dr As DataRow In dt.Rows
                     ' ZipCode must have at least six characters; for example "123456" is shown as
-                    ' "123-456". A shorter value throws, and the empty Catch stops the loop
-                    ' quietly, keeping only the rows already added.
+                    ' "123-456". A shorter value throws, and the Catch stops the loop with a
+                    ' message, keeping only the rows already added.
                     itemZipCode = dr("ZipCode").ToString.Substring(0, 3) & "-" & dr("ZipCode").ToString.Substring(3, 3)
 
                     With lvZip.Items.Add(itemZipCode, 0)
@@ -204,7 +204,7 @@ Public Class frmZip
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, ProductTitle)
         Finally
             lvZip.EndUpdate()
             Me.Cursor = Cursors.Default
