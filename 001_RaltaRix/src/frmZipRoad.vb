@@ -229,6 +229,7 @@ Public Class frmZipRoad
             End With
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, ProductTitle)
         Finally
             lvZip.EndUpdate()
             Cursor = Cursors.Default
@@ -286,7 +287,7 @@ Public Class frmZipRoad
                         strJuso = iDR("SiDo").ToString & " " & iDR("GuGun").ToString & " " & iDR("Myun").ToString & " " & iDR("RoadName").ToString
                         ' An empty part leaves a double space. For example, an empty Myun gives
                         ' "서울특별시 종로구  세종대로", and this collapses it to one space.
-                        strJuso = strJuso.Replace("  ", " ").Trim
+                        strJuso = strJuso.Replace("  ", " ").Replace("  ", " ").Trim
 
                         Dim iLI As ListViewItem = .Items.Add(strZipCode, 0)
                         iLI.SubItems.Add(strJuso)
@@ -304,6 +305,7 @@ Public Class frmZipRoad
             End With
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, ProductTitle)
         Finally
             lvRoad.EndUpdate()
             Cursor = Cursors.Default
