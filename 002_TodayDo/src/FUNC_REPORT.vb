@@ -54,8 +54,8 @@ Module FUNC_REPORT
             ' Both the localized "위치:" and the English "   at " frame prefixes become U+3000,
             ' so traces in either language split the same way.
             strLastLocNm = strExTrann.Replace("위치:", ChrW(&H3000)).Replace("   at ", ChrW(&H3000))
-            ' The last piece is the bottom frame. "   at A.B()\n   at C.D(x)" gives "C.D(x)".
-            strLastLocNm = strLastLocNm.Split(ChrW(&H3000))(strLastLocNm.Split(ChrW(&H3000)).Length - 1)
+            ' The first frame piece is where the error was thrown. "   at A.B()\n   at C.D(x)" gives "A.B()".
+            strLastLocNm = strLastLocNm.Split(ChrW(&H3000))(Math.Min(1, strLastLocNm.Split(ChrW(&H3000)).Length - 1))
             ' Cutting at "(" drops the parameter list, so "C.D(x)" becomes "C.D".
             strLastLocNm = strLastLocNm.Split("("c)(0)
 
