@@ -50,8 +50,7 @@ Public Module DF_SOUND
         Try
             If PlayStatus Then
                 PlayStatus = False
-                Dim [Nothing] As String = Nothing
-                PlaySound([Nothing], 0)
+                PlaySound(Nothing, 0)
             End If
             RaiseEvent PlayerStop()
         Catch ex As Exception
@@ -67,9 +66,8 @@ Public Module DF_SOUND
                 PlayStatus = True
                 For intNum As Integer = 1 To intRepeatCount
                     If Not PlayStatus Then Exit For
-                    ' 131072 equals &H20000, the SND_FILENAME value; without SND_ASYNC each call
-                    ' blocks, so repeats play back to back.
-                    PlaySound(CurrentFileName, 131072 + SND_NODEFAULT)
+                    ' Without SND_ASYNC each call blocks, so repeats play back to back.
+                    PlaySound(CurrentFileName, SND_FILENAME + SND_NODEFAULT)
                 Next
             Else
                 ' With no output device, two beeps replace the effect.
