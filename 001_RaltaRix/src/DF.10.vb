@@ -228,11 +228,9 @@ Partial Public Class DF
         Try
             '建立連線
             If blnOldVerExcelTF = True Then
-                strExcelName = strExcelName
                 ' The connection uses the path picked in the dialog, not strExcelName.
                 strFileConStr = String.Format(strProviderConStr, strFileName, "YES", "0")
             Else
-                strExcelName = strExcelName
                 strFileConStr = String.Format(strProviderConStr2, strFileName, "YES", "0")
             End If
 

@@ -440,12 +440,9 @@ Partial Public Class DF
 
         Try
             If blnOldVerExcelTF Then
-                ' strFileNameTmp still holds the name from before the dialog. The connection and
-                ' the file launch both use strFileName, the chosen path.
-                strFileNameTmp = strFileNameTmp
+                ' The connection and the file launch both use strFileName, the chosen path.
                 strConnect = String.Format(strFormat1, strFileName, "YES", "0")
             Else
-                strFileNameTmp = strFileNameTmp
                 strConnect = String.Format(strFormat2, strFileName, "YES", "0")
             End If
 

@@ -85,7 +85,6 @@ Partial Public Class DF
                         sqlConnection.Open()
                         sqlCmd.ExecuteNonQuery()
                     Catch ex As Exception
-                        strEtcMemo = strEtcMemo
                     Finally
                         sqlConnection.Close()
                     End Try
