@@ -6,7 +6,7 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all LANG=ko_KR.UTF-8 LC_ALL=ko_KR.UTF-8
-OUT=002_TodayDo/src/bin/Debug/net48
+OUT=TodayDo/src/bin/Debug/net48
 TESTS=tests/TodayDo.Tests/bin/Debug/net48
 
 dotnet build TodayDo.slnx -nologo -v q -clp:ErrorsOnly

@@ -9,7 +9,7 @@ Public Class LayoutTests
         Dim blnMade As Boolean = Not Directory.Exists(strDir)
         Directory.CreateDirectory(strDir)
         For Each f In {"FormSize.xml", "ListSize.xml"}
-            File.Copy(Path.Combine(strRepoRoot, "002_TodayDo", "src", "XML", f), Path.Combine(strDir, f), True)
+            File.Copy(Path.Combine(strRepoRoot, "TodayDo", "src", "XML", f), Path.Combine(strDir, f), True)
         Next
         Try
             act()

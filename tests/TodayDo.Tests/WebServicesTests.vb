@@ -9,7 +9,7 @@ Public Class WebServicesTests
     ''' </summary>
     Public Shared Function fnPlaceBesideProgram() As List(Of String)
         Dim placed As New List(Of String)
-        For Each src In {Path.Combine(strRepoRoot, "002_TodayDo", "src", "bin", "Debug", "net48", "TodayDo.exe"),
+        For Each src In {Path.Combine(strRepoRoot, "TodayDo", "src", "bin", "Debug", "net48", "TodayDo.exe"),
                          Path.Combine(strRepoRoot, "stubs", "AUpdater", "bin", "Debug", "net48", "AUpdater.exe")}
             Dim dst = Path.Combine(Application.StartupPath, Path.GetFileName(src))
             File.Copy(src, dst, True)
