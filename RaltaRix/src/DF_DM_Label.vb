@@ -94,39 +94,39 @@ Public Class DF_DM_Label
         Try
 
             Using frmLabel_Print As New frmLabelPrint()
-            If (frmLabel_Print.ShowDialog = DialogResult.OK) Then
-                ' 3 moves from the label width into the gap, so the label pitch stays the same and
-                ' only the text rectangle narrows.
-                Me.sngLabelSizeWidth = frmLabel_Print.fnGetSizeWidth - 3.0F
-                Me.sngLabelSizeHeight = frmLabel_Print.fnGetSizeHeight
-                Me.sngLabelStartX = frmLabel_Print.fnGetLocationX
-                Me.sngLabelStartY = frmLabel_Print.fnGetLocationY
-                Me.sngLabelGapWidth = frmLabel_Print.fnGetGapWidth + 3.0F
-                Me.sngLabelGapHeight = frmLabel_Print.fnGetGapHeight
-                Me.intLabelCountColumn = CInt(frmLabel_Print.fnGetCountWidth)
-                Me.intLabelCountRow = CInt(frmLabel_Print.fnGetCountHeight)
-                Me.intStartIndex = frmLabel_Print.fnGetStrartIndex
-                ' The first sheet begins at the chosen slot, leaving earlier slots blank.
-                Me.intPageIndex = Me.intStartIndex
+                If (frmLabel_Print.ShowDialog = DialogResult.OK) Then
+                    ' 3 moves from the label width into the gap, so the label pitch stays the same and
+                    ' only the text rectangle narrows.
+                    Me.sngLabelSizeWidth = frmLabel_Print.fnGetSizeWidth - 3.0F
+                    Me.sngLabelSizeHeight = frmLabel_Print.fnGetSizeHeight
+                    Me.sngLabelStartX = frmLabel_Print.fnGetLocationX
+                    Me.sngLabelStartY = frmLabel_Print.fnGetLocationY
+                    Me.sngLabelGapWidth = frmLabel_Print.fnGetGapWidth + 3.0F
+                    Me.sngLabelGapHeight = frmLabel_Print.fnGetGapHeight
+                    Me.intLabelCountColumn = CInt(frmLabel_Print.fnGetCountWidth)
+                    Me.intLabelCountRow = CInt(frmLabel_Print.fnGetCountHeight)
+                    Me.intStartIndex = frmLabel_Print.fnGetStrartIndex
+                    ' The first sheet begins at the chosen slot, leaving earlier slots blank.
+                    Me.intPageIndex = Me.intStartIndex
 
-                Using pdv As New PrintPreviewDialog
+                    Using pdv As New PrintPreviewDialog
 
-                pd.DocumentName = Me.strMeText.Trim
-                pd.DefaultPageSettings.Landscape = Me.bInWayWidth
-                pdv.Document = pd
-                Try
-                    'Set the PrintPreviewDialog icon to the standard preview icon
-                    'so that the PrintPreviewDialog icon is not blank.
-                    pdv.Icon = New Icon(Application.StartupPath & "\" & "icon.ico")
-                Catch ex As Exception
-                End Try
-                pdv.WindowState = FormWindowState.Maximized
-                ' Printing from the preview is done by the dialog itself. The result needs no
-                ' handling.
-                If (pdv.ShowDialog = DialogResult.OK) Then
+                        pd.DocumentName = Me.strMeText.Trim
+                        pd.DefaultPageSettings.Landscape = Me.bInWayWidth
+                        pdv.Document = pd
+                        Try
+                            'Set the PrintPreviewDialog icon to the standard preview icon
+                            'so that the PrintPreviewDialog icon is not blank.
+                            pdv.Icon = New Icon(Application.StartupPath & "\" & "icon.ico")
+                        Catch ex As Exception
+                        End Try
+                        pdv.WindowState = FormWindowState.Maximized
+                        ' Printing from the preview is done by the dialog itself. The result needs no
+                        ' handling.
+                        If (pdv.ShowDialog = DialogResult.OK) Then
+                        End If
+                    End Using
                 End If
-                End Using
-            End If
             End Using
         Catch ex As Exception
             Throw New Exception("DF_DM_Label:fnPrintDocument:1" & ex.Message & vbCrLf, ex)
@@ -153,27 +153,27 @@ Public Class DF_DM_Label
         Try
 
             Using frmLabel_Print As New frmLabelPrint()
-            If (frmLabel_Print.ShowDialog = DialogResult.OK) Then
-                Me.sngLabelSizeWidth = frmLabel_Print.fnGetSizeWidth
-                Me.sngLabelSizeHeight = frmLabel_Print.fnGetSizeHeight
-                Me.sngLabelStartX = frmLabel_Print.fnGetLocationX
-                Me.sngLabelStartY = frmLabel_Print.fnGetLocationY
-                Me.sngLabelGapWidth = frmLabel_Print.fnGetGapWidth
-                Me.sngLabelGapHeight = frmLabel_Print.fnGetGapHeight
-                Me.intLabelCountColumn = CInt(frmLabel_Print.fnGetCountWidth)
-                Me.intLabelCountRow = CInt(frmLabel_Print.fnGetCountHeight)
-                Me.intStartIndex = frmLabel_Print.fnGetStrartIndex
-                Me.intPageIndex = Me.intStartIndex
-                If (isPrintSettingTF) Then
-                    pdl.Document = pd
-                    ' Nothing prints if the printer dialog is cancelled.
-                    If (pdl.ShowDialog = DialogResult.OK) Then
+                If (frmLabel_Print.ShowDialog = DialogResult.OK) Then
+                    Me.sngLabelSizeWidth = frmLabel_Print.fnGetSizeWidth
+                    Me.sngLabelSizeHeight = frmLabel_Print.fnGetSizeHeight
+                    Me.sngLabelStartX = frmLabel_Print.fnGetLocationX
+                    Me.sngLabelStartY = frmLabel_Print.fnGetLocationY
+                    Me.sngLabelGapWidth = frmLabel_Print.fnGetGapWidth
+                    Me.sngLabelGapHeight = frmLabel_Print.fnGetGapHeight
+                    Me.intLabelCountColumn = CInt(frmLabel_Print.fnGetCountWidth)
+                    Me.intLabelCountRow = CInt(frmLabel_Print.fnGetCountHeight)
+                    Me.intStartIndex = frmLabel_Print.fnGetStrartIndex
+                    Me.intPageIndex = Me.intStartIndex
+                    If (isPrintSettingTF) Then
+                        pdl.Document = pd
+                        ' Nothing prints if the printer dialog is cancelled.
+                        If (pdl.ShowDialog = DialogResult.OK) Then
+                            pd.Print()
+                        End If
+                    Else
                         pd.Print()
                     End If
-                Else
-                    pd.Print()
                 End If
-            End If
             End Using
         Catch ex As Exception
             Throw New Exception("DF_DM_Label:sbPrintDocumentDirect:1" & ex.Message & vbCrLf, ex)

@@ -88,13 +88,13 @@ Public Class PriviNixButtonTop
         Dim bmp As New Bitmap(img.Width, img.Height)
         Try
             Using graphics As Graphics = Graphics.FromImage(bmp)
-            Dim colormatrix As New Imaging.ColorMatrix()
-            ' The rest of a new ColorMatrix is identity, so only alpha changes.
-            colormatrix.Matrix33 = opacity
-            Using imgAttribute As New Imaging.ImageAttributes()
-            imgAttribute.SetColorMatrix(colormatrix, Imaging.ColorMatrixFlag.[Default], Imaging.ColorAdjustType.Bitmap)
-            graphics.DrawImage(img, New Rectangle(0, 0, bmp.Width, bmp.Height), 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, imgAttribute)
-            End Using
+                Dim colormatrix As New Imaging.ColorMatrix()
+                ' The rest of a new ColorMatrix is identity, so only alpha changes.
+                colormatrix.Matrix33 = opacity
+                Using imgAttribute As New Imaging.ImageAttributes()
+                    imgAttribute.SetColorMatrix(colormatrix, Imaging.ColorMatrixFlag.[Default], Imaging.ColorAdjustType.Bitmap)
+                    graphics.DrawImage(img, New Rectangle(0, 0, bmp.Width, bmp.Height), 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, imgAttribute)
+                End Using
             End Using
         Catch ex As Exception
         End Try
@@ -109,14 +109,14 @@ Public Class PriviNixButtonTop
         Dim bmp As New Bitmap(img.Width, img.Height)
         Try
             Using graphics As Graphics = Graphics.FromImage(bmp)
-            Dim colormatrix As New Imaging.ColorMatrix()
-            colormatrix.Matrix00 = 0.9 '빨강
-            colormatrix.Matrix11 = 0.9 '녹색
-            colormatrix.Matrix22 = 0.9 '파랑
-            Using imgAttribute As New Imaging.ImageAttributes()
-            imgAttribute.SetColorMatrix(colormatrix, Imaging.ColorMatrixFlag.[Default], Imaging.ColorAdjustType.Bitmap)
-            graphics.DrawImage(img, New Rectangle(0, 0, bmp.Width, bmp.Height), 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, imgAttribute)
-            End Using
+                Dim colormatrix As New Imaging.ColorMatrix()
+                colormatrix.Matrix00 = 0.9 '빨강
+                colormatrix.Matrix11 = 0.9 '녹색
+                colormatrix.Matrix22 = 0.9 '파랑
+                Using imgAttribute As New Imaging.ImageAttributes()
+                    imgAttribute.SetColorMatrix(colormatrix, Imaging.ColorMatrixFlag.[Default], Imaging.ColorAdjustType.Bitmap)
+                    graphics.DrawImage(img, New Rectangle(0, 0, bmp.Width, bmp.Height), 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, imgAttribute)
+                End Using
             End Using
         Catch ex As Exception
         End Try
