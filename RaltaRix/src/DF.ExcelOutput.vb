@@ -82,16 +82,6 @@ Partial Public Class DF
         sd1.Filter = "Excel file (*.xls,*.xlsx)|*.xls;*.xlsx|All files (*.*)|*.*"
 
 
-        ' The existence check and delete use the name as passed in, before the dialog can replace
-        ' it. A path chosen in the dialog is checked after the dialog closes.
-        If System.IO.File.Exists(strFileName) Then
-            If blnExitsDelTF Then
-                System.IO.File.Delete(strFileName)
-            Else
-                Return False
-            End If
-        End If
-
         ' Jet (Excel 8.0) is used for .xls and ACE (Excel 12.0) for .xlsx. HDR=YES makes the first
         ' sheet row hold the column names.
         strFormat1 = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=""{0}"";Extended Properties='Excel 8.0; HDR={1}; IMEX={2}';Mode=ReadWrite|Share Deny None;Persist Security Info=False"
@@ -109,15 +99,17 @@ Partial Public Class DF
                 Return False
             Else
                 strFileName = sd1.FileName
-                If System.IO.File.Exists(strFileName) Then
-                    If blnExitsDelTF Then
-                        System.IO.File.Delete(strFileName)
-                    Else
-                        Return False
-                    End If
-                End If
             End If
 
+        End If
+
+        ' The existence check and delete use the final path, after the dialog may have replaced it.
+        If System.IO.File.Exists(strFileName) Then
+            If blnExitsDelTF Then
+                System.IO.File.Delete(strFileName)
+            Else
+                Return False
+            End If
         End If
 
         Try
@@ -408,14 +400,6 @@ Partial Public Class DF
         sd1.Filter = "Excel file (*.xls,*.xlsx)|*.xls;*.xlsx|All files (*.*)|*.*"
 
 
-        If System.IO.File.Exists(strFileName) Then
-            If blnExitsDelTF Then
-                System.IO.File.Delete(strFileName)
-            Else
-                Return False
-            End If
-        End If
-
         strFormat1 = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=""{0}"";Extended Properties='Excel 8.0; HDR={1}; IMEX={2}';Mode=ReadWrite|Share Deny None;Persist Security Info=False"
         strFormat2 = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=""{0}"";Extended Properties='Excel 12.0; HDR={1}; IMEX={2}';Mode=ReadWrite|Share Deny None;Persist Security Info=False"
 
@@ -429,12 +413,13 @@ Partial Public Class DF
             Return False
         Else
             strFileName = sd1.FileName
-            If System.IO.File.Exists(strFileName) Then
-                If blnExitsDelTF Then
-                    System.IO.File.Delete(strFileName)
-                Else
-                    Return False
-                End If
+        End If
+
+        If System.IO.File.Exists(strFileName) Then
+            If blnExitsDelTF Then
+                System.IO.File.Delete(strFileName)
+            Else
+                Return False
             End If
         End If
 
