@@ -62,12 +62,12 @@ Partial Public Class frm0AllControl
                 ' 3, four pieces, the last blank, 5 rows: 3 + 4 - 1 = 6 > 5, so 6 - 5 = 1 row is
                 ' added, giving 6 rows. The last piece gets a row of its own only when it is not
                 ' blank; clipboard text usually ends with a line break, leaving it blank.
-                Dim rowsNeeded As Integer = rowIndex + buffer.Split(vbCrLf).Length - 1
-                If buffer.Split(vbCrLf)(buffer.Split(vbCrLf).Length - 1).Trim.Length > 0 Then rowsNeeded += 1
+                Dim lines As String() = buffer.Split(vbCrLf)
+                Dim rowsNeeded As Integer = rowIndex + lines.Length - 1
+                If lines(lines.Length - 1).Trim.Length > 0 Then rowsNeeded += 1
                 If rowsNeeded > so.Rows.Count Then
                     so.Rows.Add(rowsNeeded - so.Rows.Count)
                 End If
-                Dim lines As String() = buffer.Split(vbCrLf)
                 For Each line As String In lines
                     CurColumn = colIndex
                     ' A blank line writes no cell but still moves the paste down one row, so gaps
