@@ -450,17 +450,12 @@ Partial Public Class DF
                     sbColumns.Append("[" & TargetList.Columns(i).Text.Replace("'", "''") & "] text")
                     sbDataColumns.Append("[" & TargetList.Columns(i).Text.Replace("'", "''") & "]")
                 Else
-                    If InStr(sbColumns.ToString, TargetList.Columns(i).Text & "1") = 0 Then
-                        sbColumns.Append("[" & TargetList.Columns(i).Text.Replace("'", "''") & "1] text")
-                        sbDataColumns.Append("[" & TargetList.Columns(i).Text.Replace("'", "''") & "1]")
-                    Else
-                        Dim k As Integer = 2
-                        Do While InStr(sbColumns.ToString, TargetList.Columns(i).Text & k.ToString) <> 0
-                            k += 1
-                        Loop
-                        sbColumns.Append("[" & TargetList.Columns(i).Text.Replace("'", "''") & k.ToString & "] text")
-                        sbDataColumns.Append("[" & TargetList.Columns(i).Text.Replace("'", "''") & k.ToString & "]")
-                    End If
+                    Dim k As Integer = 1
+                    Do While InStr(sbColumns.ToString, TargetList.Columns(i).Text & k.ToString) <> 0
+                        k += 1
+                    Loop
+                    sbColumns.Append("[" & TargetList.Columns(i).Text.Replace("'", "''") & k.ToString & "] text")
+                    sbDataColumns.Append("[" & TargetList.Columns(i).Text.Replace("'", "''") & k.ToString & "]")
                 End If
 
             Next
