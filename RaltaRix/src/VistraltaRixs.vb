@@ -175,9 +175,10 @@ Partial Public Class VistraltaRixs
                         End If
                     End If
 
-                    fnSetColor(Color.FromArgb(R, G, B))
+                    Dim StepColor As Color = Color.FromArgb(R, G, B)
+                    fnSetColor(StepColor)
                     ' While the pulse runs, a step landing exactly on white shows aquamarine instead.
-                    If ActPoint AndAlso fnGetColor().ToArgb = Color.White.ToArgb Then
+                    If ActPoint AndAlso StepColor.ToArgb = Color.White.ToArgb Then
                         fnSetColor(Color.Aquamarine)
                     End If
                     CCount += 1
