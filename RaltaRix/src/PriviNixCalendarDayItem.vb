@@ -49,7 +49,8 @@ Public Class PriviNixCalendarDayItem
                 If intWordCount < 2 Then intWordCount = 2    '保证最少有两个文字，过滤最小显示文本宽度可能出现有一个字节导致乱码
                 ' The cut is made in bytes, so it can split a double-byte character. The trailing
                 ' "?" it decodes to is then trimmed.
-                strWords = System.Text.Encoding.Default.GetString(System.Text.Encoding.Default.GetBytes(strItemName), 0, Math.Min(intWordCount, System.Text.Encoding.Default.GetByteCount(strItemName)))
+                Dim bytItemName As Byte() = System.Text.Encoding.Default.GetBytes(strItemName)
+                strWords = System.Text.Encoding.Default.GetString(bytItemName, 0, Math.Min(intWordCount, bytItemName.Length))
                 strWords = strWords.TrimEnd("?"c)
                 ' The five leading spaces leave room for the 16 px icon label drawn over the left
                 ' edge.
