@@ -160,13 +160,13 @@ Public Class frmJobRequestInfo
         End If
     End Sub
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
-        Dim frm As New frmJobRequestInfoDetailReg(strProgramCodeMain, strConnectString, strCompanyKey, intUserIdx, txtMeText.Text, CInt(intJobRequestIdx), 0, strVersion, blnDebugTF)
+        Using frm As New frmJobRequestInfoDetailReg(strProgramCodeMain, strConnectString, strCompanyKey, intUserIdx, txtMeText.Text, CInt(intJobRequestIdx), 0, strVersion, blnDebugTF)
 
-        ' The list reloads only when the added entry was confirmed with OK.
-        If frm.ShowDialog() = DialogResult.OK Then
-            fnUpdateInfo()
-        End If
-        frm.Dispose()
+            ' The list reloads only when the added entry was confirmed with OK.
+            If frm.ShowDialog() = DialogResult.OK Then
+                fnUpdateInfo()
+            End If
+        End Using
     End Sub
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         Dim intProcReturn As Integer = 0
