@@ -447,6 +447,9 @@ Partial Public Class DF
 
 
         Catch ex As Exception
+            ' A failed derivation (a password under eight bytes is too short a salt) reaches the
+            ' caller, as it does in fnPassDecrypt, instead of leaving no stream to return.
+            Throw
 
         Finally
             'Clear the RijndaelManaged object.
