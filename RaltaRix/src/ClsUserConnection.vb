@@ -15,6 +15,11 @@ Public Class ClsUserConnection
     ''' </summary>
     Private readBuffer As Byte() = New Byte(READ_BUFFER_SIZE) {}
 
+    ''' <summary>
+    ''' Keeps the bytes of a character that a read splits, so the next read completes it.
+    ''' </summary>
+    Private utf8Decoder As Decoder = Encoding.UTF8.GetDecoder()
+
     Private strName As String
     Private strIP As String
 
@@ -75,10 +80,16 @@ Public Class ClsUserConnection
             SyncLock ns
                 BytesRead = client.GetStream.EndRead(ar)
             End SyncLock
-            ' 0 bytes: the peer has closed the connection, so nothing more is read.
-            If BytesRead = 0 Then Exit Sub
+            ' 0 bytes: the peer has closed the connection, so nothing more is read and the
+            ' client is closed.
+            If BytesRead = 0 Then
+                client.Close()
+                Exit Sub
+            End If
 
-            Dim receivedText As String = Encoding.UTF8.GetString(readBuffer, 0, BytesRead)
+            Dim receivedChars(utf8Decoder.GetCharCount(readBuffer, 0, BytesRead) - 1) As Char
+            utf8Decoder.GetChars(readBuffer, 0, BytesRead, receivedChars, 0)
+            Dim receivedText As String = New String(receivedChars)
 
             ' Each chunk read is raised as it is, so one event may carry part of a message or
             ' several messages.
@@ -93,7 +104,8 @@ Public Class ClsUserConnection
             End SyncLock
 
         Catch err As Exception
-
+            ' Receiving has stopped, so the client is closed and a later SendData returns False.
+            client.Close()
         End Try
 
     End Sub

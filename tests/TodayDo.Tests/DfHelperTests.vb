@@ -66,6 +66,8 @@ Public Class DfHelperTests
             Assert.Equal(strText, DF.fnReturnDecrypt(strEnc, "key"))
         Next
         Assert.Equal("비밀 문장", DF.fnPassDecrypt(DF.fnPassEncrypt("비밀 문장", "password1"), "password1"))
+        ' 여덟 바이트보다 짧은 암호는 풀 때처럼 암호화에서도 그 오류를 그대로 알린다
+        Assert.Throws(Of ArgumentException)(Function() DF.fnPassEncrypt("비밀 문장", "pw"))
     End Sub
 
     ''' <summary>
@@ -156,15 +158,20 @@ Public Class DfHelperTests
                                           End SyncLock
                                       End Sub
         Using peer = listener.AcceptTcpClient()
+            ' 둘째 글자의 바이트가 두 번에 나뉘어 와도 글자는 깨지지 않는다
             Dim b = Text.Encoding.UTF8.GetBytes("안녕")
-            peer.GetStream.Write(b, 0, b.Length)
+            peer.GetStream.Write(b, 0, 4)
+            Threading.Thread.Sleep(300)
+            peer.GetStream.Write(b, 4, b.Length - 4)
             Threading.Thread.Sleep(300)
         End Using
         Threading.Thread.Sleep(500)
         listener.Stop()
         SyncLock lines
-            Assert.Equal({"안녕"}, lines)
+            Assert.Equal({"안", "녕"}, lines)
         End SyncLock
+        ' 상대가 닫으면 이쪽도 닫혀 보내기가 실패로 돌아온다
+        Assert.False(conn.SendData("끝"))
     End Sub
 
     <Fact>
