@@ -150,6 +150,9 @@ Public Class frmSmsCallBackReg
             mdCommonFunction.fnMessageBox(DF.MessageType.MsgEtcExclamation, "10회 이상 인증번호를 잘못 입력 하셨습니다. 인증번호를 다시 요청하세요.")
             btnAuth.Enabled = True
             btnAuth.Enabled = True
+            ' The code that failed ten times is dropped and the count starts again for the next one.
+            strAuthNumber = ""
+            intFaleCount = 0
         End If
 
         Return chk
@@ -389,26 +392,22 @@ Public Class frmSmsCallBackReg
         strAuthNumber = DF.fnGetRandom(4, True, False)
         If rdoAuthDiv_A.Checked Then
             'SMS 인증 처리
-            If Me.txtCallBack.fnGetOnlyNumber = "01012345678" Then
-                strAuthNumber = "1111"
-            Else
-                If DF.fnSmsSend_CRM(strConnectionString, strProgramCode, Text, "SMS인증", txtCallBack.fnGetOnlyNumber, "" _
-                           , "예제컴퍼니 발신번호 인증" & vbCrLf & "인증번호 [" & strAuthNumber & "] 를 입력하세요." _
-                           , False, Now) Then
+            If DF.fnSmsSend_CRM(strConnectionString, strProgramCode, Text, "SMS인증", txtCallBack.fnGetOnlyNumber, "" _
+                       , "예제컴퍼니 발신번호 인증" & vbCrLf & "인증번호 [" & strAuthNumber & "] 를 입력하세요." _
+                       , False, Now) Then
 
-                    mdCommonFunction.fnMessageBox(DF.MessageType.MsgEtcExclamation, "인증번호가 전송되었습니다." & vbCrLf _
-                                           & " 전송받은 인증번호를 입력하고 저장하세요.")
-                    txtAuthNumber.Focus()
-                    dtNow = Now
-                    Timer1.Start()
-                Else
-                    mdCommonFunction.fnMessageBox(DF.MessageType.MsgEtcExclamation, "인증번호 발송중 오류가 발생하였습니다." & vbCrLf _
-                                               & " 고객센터(1588-0000)로 문의하세요.")
-                    lblRemind.Text = ""
-                    btnAuth.Enabled = True
-                    txtCallBack.Enabled = True
-                    strAuthNumber = ""
-                End If
+                mdCommonFunction.fnMessageBox(DF.MessageType.MsgEtcExclamation, "인증번호가 전송되었습니다." & vbCrLf _
+                                       & " 전송받은 인증번호를 입력하고 저장하세요.")
+                txtAuthNumber.Focus()
+                dtNow = Now
+                Timer1.Start()
+            Else
+                mdCommonFunction.fnMessageBox(DF.MessageType.MsgEtcExclamation, "인증번호 발송중 오류가 발생하였습니다." & vbCrLf _
+                                           & " 고객센터(1588-0000)로 문의하세요.")
+                lblRemind.Text = ""
+                btnAuth.Enabled = True
+                txtCallBack.Enabled = True
+                strAuthNumber = ""
             End If
         Else
             'ARS 저장 및 인증 처리

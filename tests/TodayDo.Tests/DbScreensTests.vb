@@ -186,14 +186,19 @@ Public Class DbScreensTests
     <Fact>
     Public Sub TenWrongCodesForceANewRequest()
         Using frm = fnOpenCallBack()
-            fnRequestSmsCode(frm, "01012345678")
-            fnCtl(Of VistaBox)(frm, "txtAuthNumber").Text = "9999"
+            ' 어느 번호든 문자로 받은 번호로만 인증된다
+            Assert.StartsWith("인증번호가 전송되었습니다.", fnRequestSmsCode(frm, "01012345678")(0))
+            Dim strCode = fnLastSmsCode("01012345678", 4)
+            fnCtl(Of VistaBox)(frm, "txtAuthNumber").Text = If(strCode = "9999", "9998", "9999")
             Dim shown As New List(Of String)
             For i As Integer = 1 To 10
                 shown = fnSave(frm)
             Next
             Assert.Equal({"인증번호가 일치하지 않습니다.", "10회 이상 인증번호를 잘못 입력 하셨습니다. 인증번호를 다시 요청하세요."}, shown)
             Assert.True(fnCtl(Of Button)(frm, "btnAuth").Enabled)
+            ' 열 번 틀린 번호는 맞게 넣어도 더는 받지 않는다
+            fnCtl(Of VistaBox)(frm, "txtAuthNumber").Text = strCode
+            Assert.Equal({"인증번호가 일치하지 않습니다."}, fnSave(frm))
             frm.Close()
         End Using
     End Sub
