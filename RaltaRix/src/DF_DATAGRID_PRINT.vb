@@ -103,10 +103,10 @@ Public Class DF_DATAGRID_PRINT
 
     Private Sub InintPrint()
         Try
-            recNo = dgvList.Rows.Count - 1
+            ' The last row index, leaving out a new-row placeholder, which prints nothing.
+            recNo = dgvList.Rows.Count - If(dgvList.NewRowIndex >= 0, 2, 1)
             ' Gives the page count from the last row index. For example, 45 rows with PerLine 20
-            ' gives recNo 44, then Floor(2.2) + 1 = 3. A new-row placeholder counts here but is
-            ' skipped when printing. PerLine must be positive.
+            ' gives recNo 44, then Floor(2.2) + 1 = 3. PerLine must be positive.
             allCount = Math.Floor(recNo / PerLine) + 1  '  전체 페이지 수
             Try
                 fnt_Title = New Font("바탕체", 20, FontStyle.Bold, GraphicsUnit.Point)
@@ -566,7 +566,7 @@ Public Class DF_DATAGRID_PRINT
                 PageLine = 0
                 pageCount = 1
                 currNo = 0
-                recNo = dgvList.Rows.Count - 1
+                recNo = dgvList.Rows.Count - If(dgvList.NewRowIndex >= 0, 2, 1)
                 allCount = Math.Floor(recNo / PerLine) + 1 '  전체 페이지 수
             End If
         Catch ex As Exception

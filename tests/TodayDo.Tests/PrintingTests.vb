@@ -165,9 +165,11 @@ Public Class PrintingTests
     <Fact>
     Public Sub GridPrintTaxPaperAndLabelsPrint()
         Using frm As New Form
-            Dim grid = fnGrid(30)
+            ' 새 줄 자리를 빼면 꼭 한 쪽 분량인 25줄은 빈 쪽 없이 한 장이다
+            Dim grid = fnGrid(25)
+            grid.AllowUserToAddRows = True
             frm.Controls.Add(grid) : frm.Show() : Application.DoEvents()
-            Assert.True(fnPrintFromPreview(Sub() Call New DF_DATAGRID_PRINT("목록", "2026-12", CStr(Now), True, "", Nothing, grid, 25).sbPrintDocument()) >= 1)
+            Assert.Equal(1, fnPrintFromPreview(Sub() Call New DF_DATAGRID_PRINT("목록", "2026-12", CStr(Now), True, "", Nothing, grid, 25).sbPrintDocument()))
         End Using
         Dim tax As New DF_PRINT_TAXPAPER(False)
         Assert.False(CBool(fnField(tax, "isTaxPaper")))
