@@ -120,7 +120,6 @@ Public Class DF_DATAGRID_PRINT
                 Catch ex1 As Exception
                     Throw New Exception("DF_DATAGRID_PRINT:InintPrint:0" + ex.Message + vbCrLf, ex)
                 End Try
-                Throw New Exception("DF_DATAGRID_PRINT:InintPrint:1" + ex.Message + vbCrLf, ex)
             End Try
 
             pen_Header = New Pen(Color.Black, 0.4)

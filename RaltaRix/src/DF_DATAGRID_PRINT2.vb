@@ -141,7 +141,6 @@ Public Class DF_DATAGRID_PRINT2
                 Catch exFont As Exception
                     Throw New Exception("DF_LIST_PRINT2:InintPrint:0" & ex.Message & vbNewLine, ex)
                 End Try
-                Throw New Exception("DF_LIST_PRINT2:InintPrint:1" & ex.Message & vbNewLine, ex)
             End Try
             pen_Header = New Pen(Color.Black, 0.4)
             pen_Header.DashStyle = Drawing2D.DashStyle.Solid

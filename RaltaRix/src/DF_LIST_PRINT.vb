@@ -138,7 +138,6 @@ Public Class DF_LIST_PRINT
                 Catch exDw As Exception
                     Throw New Exception("DF_LIST_PRINT:InintPrint:0" & ex.Message & vbCrLf, ex)
                 End Try
-                Throw New Exception("DF_LIST_PRINT:InintPrint:1" & ex.Message & vbCrLf, ex)
             End Try
 
             pen_Header = New Pen(Color.Black, 0.4)

@@ -156,7 +156,6 @@ Public Class DF_LIST_PRINT2
                 Catch ex2 As Exception
                     Throw New Exception("DF_LIST_PRINT2:InintPrint:0" & ex.Message & vbNewLine, ex)
                 End Try
-                Throw New Exception("DF_LIST_PRINT2:InintPrint:1" & ex.Message & vbNewLine, ex)
             End Try
             ' Pen widths are in millimetres once PageUnit is set: 0.4 mm for the outer frame and
             ' 0.1 mm for grid lines.
