@@ -778,6 +778,14 @@ Public Class VistaList
 
         Dim objKey() As Object = {0, ""}
 
+        ' Without a column given (a batch update ending), the starred column keeps its star and its
+        ' hidden values while rows are hidden, so the filter can still bring them back.
+        If intExceptColumn < 0 AndAlso lvHideList.Items.Count > 0 Then
+            For Each col As ColumnHeader In Columns
+                If col.Text.EndsWith("*") Then intExceptColumn = col.Index
+            Next
+        End If
+
         ' Rebuilt from scratch: one row per distinct (column, text) pair among visible items, with
         ' Count holding how many items share it and ViewTF True.
         dtColumnData.Rows.Clear()

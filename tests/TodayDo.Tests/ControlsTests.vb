@@ -213,6 +213,26 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
+    Public Sub FilteredValuesCanBeShownAgainAfterABatchUpdate()
+        Dim lv = fnList("1", "2", "3")
+        lv.fnUseFilterTF = True
+        Using frm = fnHost(lv)
+            lv.BeginUpdate() : lv.EndUpdate()
+            Dim dt = CType(fnField(lv, "dtColumnData"), DataTable)
+            dt.Rows.Find({0, "2"})("ViewTF") = False
+            lv.fnSetFilter(0)
+            Assert.Equal(2, lv.Items.Count)
+            ' 목록을 다시 채워도 거른 열의 * 와 숨긴 값은 남아 다시 보이게 할 수 있다
+            lv.BeginUpdate() : lv.EndUpdate()
+            Assert.Equal("값*", lv.Columns(0).Text)
+            dt.Rows.Find({0, "2"})("ViewTF") = True
+            lv.fnSetFilter(0)
+            Assert.Equal(3, lv.Items.Count)
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FilterKeywordSearchKeepsEachValuesOwnCheck()
         Dim dt As New DataTable
         dt.Columns.Add("ColumnIndex", GetType(Integer)) : dt.Columns.Add("FiledText") : dt.Columns.Add("ViewTF", GetType(Boolean)) : dt.Columns.Add("Count", GetType(Integer))
