@@ -320,11 +320,12 @@ Public Class PriviNixDateTermPicker
             btnToday.Visible = False
 
         Else
+            ' Leaving range mode (the button still shows it) copies the end date into the start.
+            ' Once loaded, this runs dtpStartDate_ValueChanged, which recomputes the end for the
+            ' period. Already in single mode, the start is kept.
+            If btnViewTermTF.ButtonType2 = PriviNixButtonMini.ButonTypeText.TypeTermMonth Then dtpStartDate.Value = dtpEndDate.Value
             btnViewTermTF.ButtonType2 = PriviNixButtonMini.ButonTypeText.TypeTerm
 
-            ' Leaving range mode copies the end date into the start. Once loaded, this runs
-            ' dtpStartDate_ValueChanged, which recomputes the end for the period.
-            dtpStartDate.Value = dtpEndDate.Value
             dtpEndDate.Visible = False
             btnPrev.Visible = True
             btnNext.Visible = True

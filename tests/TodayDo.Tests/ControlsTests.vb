@@ -70,6 +70,8 @@ Public Class ControlsTests
         Using frm = fnHost(picker)
             picker.fnSetPreNextTerm = PriviNixDateTermPicker.PreNextTermDiv.TermOneMonth
             picker.fnSetStartDate = New Date(2024, 1, 15)
+            ' 코드로 정한 시작일은 뒤이어 기간이나 형식을 정해도 그대로다
+            picker.fnSetCustomFormat = "yyyy-MM"
             Dim btnNext = fnCtl(Of PriviNixButtonMini)(picker, "btnNext")
             Dim intClicks As Integer = 0
             AddHandler btnNext.Click, Sub(s, e) intClicks += 1
