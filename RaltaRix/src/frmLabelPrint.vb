@@ -18,9 +18,10 @@ Public Class frmLabelPrint
 
         Dim i, j, k As Integer
         Try
-            ' Removes from the last index down so the indices still to be removed stay valid.
+            ' Disposes from the last index down, which also removes each label from the panel, so
+            ' the indices still to be removed stay valid and no old label keeps its handle.
             For i = pnPreview.Controls.Count - 1 To 0 Step -1
-                pnPreview.Controls.RemoveAt(i)
+                pnPreview.Controls(i).Dispose()
             Next
             For j = 0 To (txtCountHeight.fnMoneyValue - 1)
                 For k = 0 To (txtCountWidth.fnMoneyValue - 1)

@@ -141,6 +141,10 @@ Public Class PrintingTests
                 ' 아이라벨 427 은 A4 (210 x 297) 에 2 x 6 장
                 cbo.SelectedIndex = 2
                 Assert.Equal(12, fnCtl(Of VistaBox)(frm, "txtCountAll").fnMoneyValue)
+                ' 미리보기를 다시 그리면 전의 라벨은 버려진다
+                Dim lblOld = fnCtl(Of Panel)(frm, "pnPreview").Controls(0)
+                txtX.Text = "6"
+                Assert.True(lblOld.IsDisposed)
                 ' 크기가 비었거나 시작 X 가 용지 밖이면 확인을 받지 않는다
                 For Each change As Action In {Sub() txtWidth.Text = "", Sub() txtX.Text = "300"}
                     cbo.SelectedIndex = 1 : cbo.SelectedIndex = 2
