@@ -36,7 +36,6 @@ Public Class DF_WEB_DOWNLOADER
     End Function
 
     Public Function fnDownLoad(ByVal SaveFilePath As String, ByVal SaveFileName As String, ByVal DownFilePath As String, ByVal DownFileName As String) As Integer
-        Dim FsS As FileStream
         ' A VB array bound is the top index, so this holds 1025 bytes, but only the first 1024 are
         ' filled.
         Dim vbyteBuffer(BUFFERSIZE) As Byte
@@ -63,31 +62,36 @@ Public Class DF_WEB_DOWNLOADER
             Dim resquest As WebRequest = System.Net.WebRequest.Create(DownFilePath & DownFileName)
 
             '取得系統回應
-            Dim response As WebResponse = resquest.GetResponse
+            ' The Using blocks close the file, the stream and the response even when a read or a
+            ' write fails, so the file is not left open.
+            Using response As WebResponse = resquest.GetResponse
 
-            '建立一個資料流
-            Dim stream As Stream = response.GetResponseStream
+                '建立一個資料流
+                Using stream As Stream = response.GetResponseStream
 
-            FsS = New FileStream(SaveFilePath & SaveFileName, FileMode.Create)
+                    Using FsS As New FileStream(SaveFilePath & SaveFileName, FileMode.Create)
 
-            '從資料流一次讀取 BUFFER 指定大小的資料
-            Do
-                ' Read returns 0 only at end of stream. Writing 0 bytes changes nothing, and the
-                ' loop then ends.
-                ByteSize = stream.Read(vbyteBuffer, OFFSET, BUFFERSIZE)
-                '逐步將資料寫入檔案中
-                FsS.Write(vbyteBuffer, OFFSET, ByteSize)
-                totalbytes += ByteSize
-                intReadByte += ByteSize
-                ' Keeps the form responsive during the download, so this must run on the UI
-                ' thread.
-                Application.DoEvents()
-            Loop While ByteSize <> 0
+                        '從資料流一次讀取 BUFFER 指定大小的資料
+                        Do
+                            ' Read returns 0 only at end of stream. Writing 0 bytes changes
+                            ' nothing, and the loop then ends.
+                            ByteSize = stream.Read(vbyteBuffer, OFFSET, BUFFERSIZE)
+                            '逐步將資料寫入檔案中
+                            FsS.Write(vbyteBuffer, OFFSET, ByteSize)
+                            totalbytes += ByteSize
+                            intReadByte += ByteSize
+                            ' Keeps the form responsive during the download, so this must run on
+                            ' the UI thread.
+                            Application.DoEvents()
+                        Loop While ByteSize <> 0
 
-            '關閉檔案
-            FsS.Close()
-            stream.Close()
-            response.Close()
+                        '關閉檔案
+                        FsS.Close()
+                        stream.Close()
+                        response.Close()
+                    End Using
+                End Using
+            End Using
             System.Threading.Thread.Sleep(50)
         Catch ex As Exception
         End Try

@@ -195,5 +195,25 @@ Public Class DfHelperTests
         Assert.Equal("/files/files", strAsked)
         Assert.Equal("내려받은 내용", File.ReadAllText(Path.Combine(strDir, "files")))
         Assert.Equal(Text.Encoding.UTF8.GetByteCount("내려받은 내용"), intBytes)
+
+        ' 받는 도중에 응답이 깨져도 파일은 닫혀 다시 열 수 있다
+        Dim tcp As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        tcp.Start()
+        Dim t As New Threading.Thread(Sub()
+                                          Using c = tcp.AcceptTcpClient()
+                                              Dim r As New StreamReader(c.GetStream)
+                                              While r.ReadLine() <> "" : End While
+                                              Dim b = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Transfer-Encoding: chunked" & vbCrLf & vbCrLf & "3" & vbCrLf & "abc" & vbCrLf)
+                                              c.GetStream.Write(b, 0, b.Length)
+                                              Threading.Thread.Sleep(300)
+                                              b = Text.Encoding.ASCII.GetBytes("ZZZ" & vbCrLf)
+                                              c.GetStream.Write(b, 0, b.Length)
+                                          End Using
+                                      End Sub)
+        t.Start()
+        Call New DF_WEB_DOWNLOADER().fnDownLoad(strDir & "\cut", "http://127.0.0.1:" & CType(tcp.LocalEndpoint, Net.IPEndPoint).Port & "/cut")
+        t.Join()
+        tcp.Stop()
+        File.Open(Path.Combine(strDir, "cut"), FileMode.Open, FileAccess.ReadWrite, FileShare.None).Dispose()
     End Sub
 End Class
