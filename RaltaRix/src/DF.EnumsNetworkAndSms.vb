@@ -133,8 +133,8 @@ Partial Public Class DF
         Dim blnCmpNumber As Boolean = False
         Try
             Dim strKeyName As String = "Software\\Microsoft\\Windows\\CurrentVersion\\Run"
-            Dim SoftKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey(strKeyName, True)
-            '지정 키를 열고 쓰기권한을 사용한다. 읽기 전용은 false
+            Dim SoftKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey(strKeyName)
+            '값을 읽기만 하므로 지정 키를 읽기 전용으로 연다. 관리자 권한이 없어도 열린다.
 
             blnCmpNumber = Not (SoftKey.GetValue(strProgramName, "").ToString = "")
             '부합하는 자식키를 찾아서 값을 돌려준다. 
