@@ -237,14 +237,6 @@ Partial Public Class DF
         sd1.Filter = "Excel file (*.xls)|*.xls|All files (*.*)|*.*"
 
 
-        If System.IO.File.Exists(strFileName) Then
-            If blnExitsDelTF Then
-                System.IO.File.Delete(strFileName)
-            Else
-                Return False
-            End If
-        End If
-
         strFormat1 = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=""{0}"";Extended Properties='Excel 8.0; HDR={1}; IMEX={2}';Mode=ReadWrite|Share Deny None;Persist Security Info=False"
         strFormat2 = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=""{0}"";Extended Properties='Excel 12.0; HDR={1}; IMEX={2}';Mode=ReadWrite|Share Deny None;Persist Security Info=False"
 
@@ -264,6 +256,15 @@ Partial Public Class DF
                 strFileName = sd1.FileName
             End If
 
+        End If
+
+        ' The existence check and delete use the final path, after the dialog may have replaced it.
+        If System.IO.File.Exists(strFileName) Then
+            If blnExitsDelTF Then
+                System.IO.File.Delete(strFileName)
+            Else
+                Return False
+            End If
         End If
 
         Try
