@@ -295,7 +295,7 @@ Public Class DF_DATAGRID_PRINT
             ev.Graphics.PageUnit = GraphicsUnit.Millimeter
 
             While PageLine < PerLine And currNo <= recNo
-                ' A new-row placeholder advances currNo but takes no line on the page.
+                ' recNo stops before a new-row placeholder, which would take no line on the page.
                 If Not dgvList.Rows(currNo).IsNewRow Then
                     ' Title, target date and left header text appear only above the first page.
                     If currNo = 0 And PageLine = 0 Then
