@@ -62,8 +62,8 @@ Public Class DF_WEB_DOWNLOADER
             Dim resquest As WebRequest = System.Net.WebRequest.Create(DownFilePath & DownFileName)
 
             '取得系統回應
-            ' The Using blocks close the file, the stream and the response even when a read or a
-            ' write fails, so the file is not left open.
+            ' The Using blocks close the file, the stream and the response, in that order, when the
+            ' loop ends and also when a read or a write fails, so the file is not left open.
             Using response As WebResponse = resquest.GetResponse
 
                 '建立一個資料流
@@ -84,11 +84,6 @@ Public Class DF_WEB_DOWNLOADER
                             ' the UI thread.
                             Application.DoEvents()
                         Loop While ByteSize <> 0
-
-                        '關閉檔案
-                        FsS.Close()
-                        stream.Close()
-                        response.Close()
                     End Using
                 End Using
             End Using
