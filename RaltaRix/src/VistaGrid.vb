@@ -472,13 +472,25 @@ Public Class VistaGrid
     End Sub
     Protected Overrides Sub OnColumnRemoved(ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs)
         MyBase.OnColumnRemoved(e)
-        If e.Column.Index = intCheckedIndex Then
+        ' The removed column may no longer carry its old index, so the checked column is known
+        ' by its cell type as in OnColumnAdded. Removing a column before it moves it one to the
+        ' left.
+        If e.Column.CellTemplate.GetType().Name = "DataGridViewCheckBoxCell" And intCheckedIndex >= 0 Then
             htCheckItem.Clear()
             intCheckedIndex = -1
+        ElseIf intCheckedIndex > 0 AndAlso (intCheckedIndex >= Columns.Count OrElse Columns(intCheckedIndex).CellTemplate.GetType().Name <> "DataGridViewCheckBoxCell") Then
+            intCheckedIndex -= 1
         End If
     End Sub
     Protected Overrides Sub OnSorted(ByVal e As System.EventArgs)
         MyBase.OnSorted(e)
+        ' The checked set is keyed by row index, so it is rebuilt for the rows' new order.
+        htCheckItem.Clear()
+        If intCheckedIndex >= 0 Then
+            For Each row As DataGridViewRow In Rows
+                If row.Cells(intCheckedIndex).Value IsNot DBNull.Value AndAlso CBool(If(row.Cells(intCheckedIndex).Value, False)) Then htCheckItem.Add(row.Index, row)
+            Next
+        End If
         Call fnUpDateCellColor()
     End Sub
     ''' <summary>

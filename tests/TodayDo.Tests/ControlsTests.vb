@@ -190,7 +190,22 @@ Public Class ControlsTests
             Application.DoEvents()
             Assert.Equal({"다", "가", "나"}, fnVisibleNames(grid))
             Assert.Equal(3, grid.fnCheckedCount)
+            ' 정렬 전에 "가", 정렬 뒤에 "나" 의 체크를 풀면 선택은 "다" 하나가 남는다
+            grid.Rows(1).Cells(0).Value = False
+            grid.fnSortByColumnIndex(1, False, True)
+            grid.Rows(1).Cells(0).Value = False
+            Assert.Equal({"가", "나", "다"}, fnVisibleNames(grid))
+            Assert.Equal(1, grid.fnCheckedCount)
             frm.Close()
+        End Using
+        ' 앞 열을 빼면 체크 열의 번호가 따라가고, 체크 열을 빼면 없어진다
+        Using grid2 As New VistaGrid
+            grid2.fnColumnsAddTextBox("Memo", "메모", 80)
+            grid2.fnColumnsAddCheckBox("SelectTF", "선택")
+            grid2.Columns.RemoveAt(0)
+            Assert.Equal(0, grid2.fnCheckedIndex)
+            grid2.Columns.RemoveAt(0)
+            Assert.Equal(-1, grid2.fnCheckedIndex)
         End Using
     End Sub
 
