@@ -332,9 +332,9 @@ Public Class DF_DATAGRID_PRINT2
             ' Every page, the first too, starts at the top margin as shifted for the printer.
             sngPosY = XYPOS_Y
             ev.Graphics.PageUnit = GraphicsUnit.Millimeter
-            ' Rows keep being added while the top of the next row is above sngEndHeight plus one
-            ' row height, and stop after the last grid row.
-            While sngPosY < sngEndHeight + sngItemHigh And Me.intLineCurrent <= intLineAll
+            ' Rows keep being added while the next row ends above the footer, at sngEndHeight
+            ' below the top margin, and stop after the last grid row.
+            While sngPosY + sngItemHigh <= XYPOS_Y + sngEndHeight And Me.intLineCurrent <= intLineAll
 
                 ' The title block and agreement table appear only before the first row of page 1.
                 If intLineCurrent = 0 And intPageCurrent = 1 Then

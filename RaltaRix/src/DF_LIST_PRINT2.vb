@@ -328,9 +328,9 @@ Public Class DF_LIST_PRINT2
 
             ev.Graphics.PageUnit = GraphicsUnit.Millimeter
             ' One call of this handler draws one page, one row per pass. The page ends when the
-            ' rows run out or when the top of the next row reaches the usable height plus one row
-            ' height. So the last row may start up to one row past sngEndHeight.
-            While sngPosY < sngEndHeight + sngItemHigh And intLineCurrent <= intLineAll
+            ' rows run out or when the next row would end below the usable height, where the
+            ' footer band starts.
+            While sngPosY + sngItemHigh <= XYPOS_Y + sngEndHeight And intLineCurrent <= intLineAll
                 ' The title block, approval box and custom table appear only on page 1, before the
                 ' first row.
                 If intLineCurrent = 0 And intPageCurrent = 1 Then

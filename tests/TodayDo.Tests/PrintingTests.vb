@@ -58,6 +58,23 @@ Public Class PrintingTests
         Return strText.Count(Function(c) c = ControlChars.FormFeed)
     End Function
 
+    ''' <summary>
+    ''' strPdf 의 첫 쪽을 72dpi 로 그렸을 때 왼쪽 sngLeft mm, 위 sngTop mm 부터 오른쪽 sngRight mm, 쪽 아래 끝까지의 어두운 점 수
+    ''' </summary>
+    Private Shared Function fnDarkPixels(ByVal strPdf As String, ByVal sngLeft As Single, ByVal sngTop As Single, Optional ByVal sngRight As Single = 999) As Integer
+        Dim strPng = Path.Combine(Path.GetTempPath, "todaydo-page")
+        Process.Start(New ProcessStartInfo("pdftoppm", "-r 72 -f 1 -l 1 -singlefile -png """ & strPdf & """ " & strPng) With {.UseShellExecute = False}).WaitForExit()
+        Dim intDark = 0
+        Using bmp As New Bitmap(strPng & ".png")
+            For x As Integer = CInt(sngLeft / 25.4 * 72) To Math.Min(CInt(sngRight / 25.4 * 72), bmp.Width - 1)
+                For y As Integer = CInt(sngTop / 25.4 * 72) To bmp.Height - 1
+                    If bmp.GetPixel(x, y).GetBrightness < 0.5 Then intDark += 1
+                Next
+            Next
+        End Using
+        Return intDark
+    End Function
+
     Private Shared Function fnList(ByVal intRows As Integer) As ListView
         Dim lv As New ListView With {.View = View.Details}
         lv.Columns.Add("번호", 60) : lv.Columns.Add("이름", 120) : lv.Columns.Add("메모", 200)
@@ -100,6 +117,15 @@ Public Class PrintingTests
         Dim footers = CType(fnField(prn, "aryFilePrint"), ArrayList).Cast(Of MyCode).Select(Function(m) Convert.ToString(m(1))).Where(Function(t) t.Contains(" / ")).ToList
         Assert.Contains(intPages & " / " & intPages, footers)
         Assert.DoesNotContain("1 / 0", footers)
+        ' 줄 높이가 10mm 여도 줄은 쪽마다 쪽 번호 칸 위에서 끝난다
+        prn = New DF_LIST_PRINT2("시험", fnList(80), "목록 제목", psngItemHigh:=10)
+        Dim doc = prn.fnGetPrintDocument
+        doc.PrintController = New PreviewPrintController
+        doc.Print()
+        Dim draws = CType(fnField(prn, "aryFilePrint"), ArrayList).Cast(Of MyCode).Where(Function(m) m.fnText = "DrawString").ToList
+        For Each footer In draws.Where(Function(m) Convert.ToString(m(1)).Contains(" / "))
+            Assert.All(draws.Where(Function(m) CInt(m(0)) = CInt(footer(0)) AndAlso Not Convert.ToString(m(1)).Contains(" / ")), Sub(m) Assert.InRange(CType(m(4), RectangleF).Bottom, 0, CType(footer(4), RectangleF).Top))
+        Next
     End Sub
 
     <Fact>
@@ -109,6 +135,9 @@ Public Class PrintingTests
             frm.Controls.Add(grid) : frm.Show() : Application.DoEvents()
             Dim prn As New DF_DATAGRID_PRINT2("시험", grid, "목록 제목")
             fnPagesOnTheSecondRun(prn, AddressOf prn.fnGetPrintDocument)
+            ' 줄 높이가 10mm 여도 표는 쪽 번호 칸 (위 끝 200mm) 위에서 끝나므로, 표의 왼쪽 선 (15mm) 은 201mm 아래에 없다
+            prn = New DF_DATAGRID_PRINT2("시험", grid, "목록 제목", psngItemHigh:=10)
+            Assert.Equal(0, fnDarkPixels(fnPrintedPdf(Sub() prn.fnGetPrintDocument().Print()), 14, 201, 16))
         End Using
     End Sub
 
@@ -191,19 +220,8 @@ Public Class PrintingTests
             ' 둘째 줄의 메모 칸은 이름 칸에 합쳐진다
             grid.Rows(1).Cells("Memo").Value = vbNullChar
             Dim prn As New DF_DATAGRID_PRINT2("시험", grid, "목록 제목")
-            Dim strPdf = fnPrintedPdf(Sub() prn.fnGetPrintDocument().Print())
-            Dim strPng = Path.Combine(Path.GetTempPath, "todaydo-merge")
-            Process.Start(New ProcessStartInfo("pdftoppm", "-r 72 -f 1 -l 1 -singlefile -png """ & strPdf & """ " & strPng) With {.UseShellExecute = False}).WaitForExit()
-            Using bmp As New Bitmap(strPng & ".png")
-                ' 표는 왼쪽 15mm 에서 267mm 폭으로 그려지므로 286mm 부터 오른쪽 끝까지는 비어 있어야 한다
-                Dim intDark = 0
-                For x As Integer = CInt(286 / 25.4 * 72) To bmp.Width - 1
-                    For y As Integer = 0 To bmp.Height - 1
-                        If bmp.GetPixel(x, y).GetBrightness < 0.5 Then intDark += 1
-                    Next
-                Next
-                Assert.Equal(0, intDark)
-            End Using
+            ' 표는 왼쪽 15mm 에서 267mm 폭으로 그려지므로 286mm 부터 오른쪽 끝까지는 비어 있어야 한다
+            Assert.Equal(0, fnDarkPixels(fnPrintedPdf(Sub() prn.fnGetPrintDocument().Print()), 286, 0))
         End Using
     End Sub
 End Class
