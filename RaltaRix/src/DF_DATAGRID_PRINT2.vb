@@ -403,10 +403,14 @@ Public Class DF_DATAGRID_PRINT2
                                     sngHeaderWidth = sngColumnWidth
 
                                     For k As Integer = j + 1 To dgvList.Columns.Count - 1
-                                        If dgvList.Columns(k).HeaderText.Split("_").Length <= m OrElse strHeader <> dgvList.Columns(k).HeaderText.Split("_")(m) Then
-                                            Exit For
+                                        ' Columns that are not printed are passed over, neither
+                                        ' widening the cell nor ending the run.
+                                        If dgvList.Columns(k).Visible = True And Not dgvList.Columns(k).Name = "SelectTF" Then
+                                            If dgvList.Columns(k).HeaderText.Split("_").Length <= m OrElse strHeader <> dgvList.Columns(k).HeaderText.Split("_")(m) Then
+                                                Exit For
+                                            End If
+                                            sngHeaderWidth = sngHeaderWidth + dgvList.Columns(k).Width * intListToA4Rate
                                         End If
-                                        sngHeaderWidth = sngHeaderWidth + dgvList.Columns(k).Width * intListToA4Rate
                                         ' Advancing j skips the columns just merged, so they are
                                         ' not drawn again in this band.
                                         j = j + 1

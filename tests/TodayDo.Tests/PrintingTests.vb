@@ -222,6 +222,11 @@ Public Class PrintingTests
             Dim prn As New DF_DATAGRID_PRINT2("시험", grid, "목록 제목")
             ' 표는 왼쪽 15mm 에서 267mm 폭으로 그려지므로 286mm 부터 오른쪽 끝까지는 비어 있어야 한다
             Assert.Equal(0, fnDarkPixels(fnPrintedPdf(Sub() prn.fnGetPrintDocument().Print()), 286, 0))
+            ' 숨은 열은 같은 머리글 ("정보_") 의 칸을 넓히지 않는다
+            grid.Rows(1).Cells("Memo").Value = "메모"
+            grid.Columns("Name").HeaderText = "정보_이름" : grid.Columns("Memo").HeaderText = "정보_메모" : grid.Columns("Memo").Visible = False
+            prn = New DF_DATAGRID_PRINT2("시험", grid, "목록 제목", pintHeaderRowCount:=2)
+            Assert.Equal(0, fnDarkPixels(fnPrintedPdf(Sub() prn.fnGetPrintDocument().Print()), 286, 0))
         End Using
     End Sub
 End Class
