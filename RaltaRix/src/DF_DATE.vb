@@ -369,8 +369,10 @@ Public Module DF_DATE
         Dim dtResult As Date
         dtResult = InDate
         dtResult = CType("2000-01-01 " & InDate.ToString("HH:mm:ss"), Date)
-        If dtResult.Hour < 4 Then
-            dtResult = InDate.AddDays(1)
+        ' With DaySkip4Hour, times before 04:00 belong to the day before, so they move to
+        ' 2000-01-02 and come after the later hours.
+        If DaySkip4Hour AndAlso dtResult.Hour < 4 Then
+            dtResult = dtResult.AddDays(1)
         End If
         Return dtResult
     End Function
@@ -402,15 +404,15 @@ Public Module DF_DATE
                         Case 1
 
                             If (IsNumeric(strBirthday.Split("/")(0)) And IsNumeric(strBirthday.Split("/")(1)) And IsNumeric(strBirthday.Split("/")(2))) = True Then
-                                ' Four hours are taken off the current time, so before 04:00 the
+                                ' Four hours are taken off the target time, so before 04:00 the
                                 ' previous day's lunar date is the one compared.
-                                If (CType(strBirthday.Split("/")(1), Integer) = CType((fnGetSol2Lun(Now.AddHours(-4))).Split("-")(1), Integer)) And (CType(strBirthday.Split("/")(2), Integer) = CType((fnGetSol2Lun(Now.AddHours(-4))).Split("-")(2), Integer)) Then
+                                If (CType(strBirthday.Split("/")(1), Integer) = CType((fnGetSol2Lun(dtTargetDate.AddHours(-4))).Split("-")(1), Integer)) And (CType(strBirthday.Split("/")(2), Integer) = CType((fnGetSol2Lun(dtTargetDate.AddHours(-4))).Split("-")(2), Integer)) Then
                                     blnBirthdayTF = True
                                 End If
                             End If
                         Case 0
                             If (IsNumeric(strBirthday.Split("/")(0)) And IsNumeric(strBirthday.Split("/")(1))) = True Then
-                                If (CType(strBirthday.Split("/")(0), Integer) = CType((fnGetSol2Lun(Now.AddHours(-4))).Split("-")(1), Integer)) And (CType(strBirthday.Split("/")(1), Integer) = CType((fnGetSol2Lun(Now.AddHours(-4))).Split("-")(2), Integer)) Then
+                                If (CType(strBirthday.Split("/")(0), Integer) = CType((fnGetSol2Lun(dtTargetDate.AddHours(-4))).Split("-")(1), Integer)) And (CType(strBirthday.Split("/")(1), Integer) = CType((fnGetSol2Lun(dtTargetDate.AddHours(-4))).Split("-")(2), Integer)) Then
                                     blnBirthdayTF = True
                                 End If
                             End If

@@ -22,6 +22,15 @@ Public Class DfHelperTests
         If intLeap > 0 AndAlso intMonth >= intLeap Then intMonth -= 1
         Assert.True(DF_DATE.fnBirthDayTF("1990/" & intMonth & "/" & cal.GetDayOfMonth(dtNow), False, Now))
         Assert.False(DF_DATE.fnBirthDayTF("1990/" & intMonth & "/말일", False, Now))
+        ' 다른 날을 주면 그날의 음력과 비교한다 (양력 2024-02-10 낮은 음력 1월 1일)
+        Assert.True(DF_DATE.fnBirthDayTF("1990/1/1", False, New Date(2024, 2, 10, 12, 0, 0)))
+        Assert.True(DF_DATE.fnBirthDayTF("1/1", False, New Date(2024, 2, 10, 12, 0, 0)))
+    End Sub
+
+    <Fact>
+    Public Sub OneTimeMovesHoursBeforeFourToTheNextDayOnlyWhenAsked()
+        Assert.Equal(New Date(2000, 1, 2, 3, 30, 0), DF_DATE.fnGetOneTime(New Date(2024, 5, 20, 3, 30, 0), True))
+        Assert.Equal(New Date(2000, 1, 1, 3, 30, 0), DF_DATE.fnGetOneTime(New Date(2024, 5, 20, 3, 30, 0)))
     End Sub
 
     <Fact>
