@@ -89,6 +89,8 @@ Public Class DF_WEB_DOWNLOADER
             End Using
             System.Threading.Thread.Sleep(50)
         Catch ex As Exception
+            ' A failed download reaches the caller, as the file may be missing or partial.
+            Throw
         End Try
 
         ' This returns the pending count for the progress bars, which may include earlier

@@ -220,7 +220,8 @@ Public Class DfHelperTests
                                           End Using
                                       End Sub)
         t.Start()
-        Call New DF_WEB_DOWNLOADER().fnDownLoad(strDir & "\cut", "http://127.0.0.1:" & CType(tcp.LocalEndpoint, Net.IPEndPoint).Port & "/cut")
+        ' 실패는 호출한 쪽에 알려진다
+        Assert.ThrowsAny(Of Exception)(Function() New DF_WEB_DOWNLOADER().fnDownLoad(strDir & "\cut", "http://127.0.0.1:" & CType(tcp.LocalEndpoint, Net.IPEndPoint).Port & "/cut"))
         t.Join()
         tcp.Stop()
         File.Open(Path.Combine(strDir, "cut"), FileMode.Open, FileAccess.ReadWrite, FileShare.None).Dispose()
