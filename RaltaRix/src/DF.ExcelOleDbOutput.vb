@@ -173,7 +173,7 @@ Partial Public Class DF
     End Function
     ''' <summary>
     ''' Unlike fnExcelOutput, the save dialog is always shown. Errors inside the export are caught
-    ''' with no rethrow, so the result is True whenever the dialog is confirmed.
+    ''' with no rethrow and make the result False.
     ''' </summary>
     Public Shared Function fnExcelOutput2(ByVal TargetList As ListView, ByVal strFileName As String, Optional ByVal blnExitsDelTF As Boolean = True, Optional ByRef blnOldVerExcelTF As Boolean = True, Optional ByVal blnRunExcelTF As Boolean = True) As Boolean
         '目的:汇出excel
@@ -300,6 +300,7 @@ Partial Public Class DF
             cwConnectionExcel.Close()
 
         Catch ex As Exception
+            fnExcelOutput2 = False
         Finally
             If Not cwConnectionExcel Is Nothing Then
                 cwConnectionExcel.Close()
