@@ -562,9 +562,11 @@ Public Class VistaList
                 ' separate widths only if one of these differs.
                 strSelect = "FormName='" & Me.FindForm.Name & "' AND ListName='" & Me.Name & "'"
                 Dim rows As DataRow() = dsFormSize.Tables("ListViewSize").Select(strSelect)
+                ' The saved widths are read aside, so the baseline stays when their count differs.
+                Dim intSavedWidth(rows.Length) As Integer
                 For idx As Integer = 0 To rows.Length - 1
                     dr = rows(idx)
-                    ColumnWidth(iCnt) = dr("Width")
+                    intSavedWidth(iCnt) = dr("Width")
                     iCnt = iCnt + 1
                 Next
 
@@ -584,10 +586,12 @@ Public Class VistaList
                         ' column while saved widths are applied.
                         AutoColumnActionTF = False
                         For Each col As ColumnHeader In Me.Columns
-                            col.Width = ColumnWidth(iCnt)
+                            col.Width = intSavedWidth(iCnt)
                             iCnt = iCnt + 1
                         Next
                         AutoColumnActionTF = True
+                        ' The saved widths become the baseline that auto-size scales from.
+                        fnCalculateColumnSize()
                     End If
                 End If
             End If

@@ -82,4 +82,28 @@ Public Class LayoutTests
                 Next
             End Sub)
     End Sub
+
+    ''' <summary>
+    ''' 자동 너비 목록: 저장된 너비가 기준이 되어 목록을 넓히면 그 비율로 늘고, 열 수가 다르면 저장된 너비는 버려진다.
+    ''' </summary>
+    <Fact>
+    Public Sub AutoSizedListScalesFromItsSavedWidths()
+        fnWithLayoutFiles(
+            Sub()
+                For intRun As Integer = 1 To 3
+                    Using frm As New Form With {.Name = "frmAutoSize"}
+                        Dim lv As New VistaList With {.Name = "lvAuto", .View = View.Details, .Size = New Size(225, 100), .fnAutoSizeColumn = True}
+                        For i As Integer = 1 To If(intRun = 3, 3, 2) : lv.Columns.Add("열" & i, 100) : Next
+                        frm.Controls.Add(lv) : frm.Show() : Application.DoEvents()
+                        If intRun = 1 Then lv.Columns(0).Width = 200
+                        lv.Width = 625
+                        Application.DoEvents()
+                        Dim widths = lv.Columns.Cast(Of ColumnHeader).Select(Function(c) c.Width).ToArray
+                        If intRun = 2 Then Assert.Equal({400, 200}, widths)
+                        If intRun = 3 Then Assert.Equal({200, 200, 200}, widths)
+                        frm.Close()
+                    End Using
+                Next
+            End Sub)
+    End Sub
 End Class
